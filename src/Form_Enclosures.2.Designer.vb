@@ -1,0 +1,51 @@
+Partial Class Form_Enclosures
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BS_series As System.Windows.Forms.BindingSource
+    Friend WithEvents Series As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents BS_sizes As System.Windows.Forms.BindingSource
+    Friend WithEvents BS_data As System.Windows.Forms.BindingSource
+    Friend WithEvents napolniy_prozr_dver As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_splosh_dver As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_mont_plata As System.Windows.Forms.CheckBox
+    Friend WithEvents Kolvo_shkafov As System.Windows.Forms.NumericUpDown
+    Friend WithEvents napolniy_bok_paneli As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_razdel_panel As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_cokol100 As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_cokol200 As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_cokol_pered As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_cokol_bok As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_plata_kab_vvod As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_plata_kab_vvod_1 As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_plata_kab_vvod_2 As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_plata_kab_vvod_3 As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_Soed_shkaf As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_Soed_shkaf_stand As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_Soed_shkaf_bistr As System.Windows.Forms.RadioButton
+    Friend WithEvents napolniy_rim_bolti As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_ogranich_dver As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_karman_dok As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_dver_vikl As System.Windows.Forms.CheckBox
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents status_kolvo As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents DGV_Basket As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents DGV_Size As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Panel_napolnie_shkafi As System.Windows.Forms.Panel
+    Friend WithEvents napolniy_poper_reik_dveri_kol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents napolniy_poper_reik_dveri As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_poper_reik_3_kol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents napolniy_poper_reik_3 As System.Windows.Forms.CheckBox
+    Friend WithEvents napolniy_poper_reik_2_kol As System.Windows.Forms.NumericUpDown
+    Friend WithEvents napolniy_poper_reik_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents napolniy_poper_reik_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+End Class
