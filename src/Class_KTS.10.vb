@@ -1,6 +1,5 @@
 Partial Public Class Class_KTS
 
-    Const pass As String = "3123falkfqsd@#gnpn534dshd265"
 
 
     ''' <summary>
@@ -207,10 +206,7 @@ Partial Public Class Class_KTS
                 'Раскрываем столбцы
                 sheet_spoc.Columns("P:R").EntireColumn.Hidden = False
 
-                Dim applicationType As Type = Type.GetTypeFromCLSID(New System.Guid("00020821-0000-0000-C000-000000000046"))
-                Dim chart As Microsoft.Office.Interop.Excel.Chart = CType(Activator.CreateInstance(applicationType), Microsoft.Office.Interop.Excel.Chart)
-
-                chart = CType(workbook_.Charts.Add(), Microsoft.Office.Interop.Excel.Chart)
+                Dim chart As Microsoft.Office.Interop.Excel.Chart = CType(workbook_.Charts.Add(), Microsoft.Office.Interop.Excel.Chart)
                 chart.Name = "Диаграмма_проекта"
 
                 'Обозначение границ диаграммы 

@@ -5,7 +5,6 @@ Imports System.Windows.Forms
 
 Partial Public Class Class_KTS
 
-    Const pass As String = "WORKBOOK_PROTECTION_PASSWORD"
 
     Public Sub gant_granici()
         Dim sheet_project As Excel.Worksheet

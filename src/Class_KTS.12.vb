@@ -2,7 +2,6 @@ Imports Microsoft.Office.Interop.Excel
 Imports Excel = Microsoft.Office.Interop.Excel
 Partial Public Class Class_KTS
 
-    Private Const pass As String = "WORKBOOK_PASSWORD_PLACEHOLDER"
 
     Sub analys()
         Dim r As Integer

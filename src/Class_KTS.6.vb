@@ -3,7 +3,6 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 Partial Public Class Class_KTS
 
-    Const pass As String = "3123falkfqsd@#gnpn534dshd265"
 
     Public Sub delete_element_kts(tip As String)
         On Error GoTo error_

@@ -5,7 +5,6 @@ Imports System.Linq
 
 Partial Public Class Class_KTS
 
-    Private Const pass As String = "3123falkfqsd@#gnpn534dshd265"
 
 
     ''' <summary>

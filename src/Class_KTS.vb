@@ -1,6 +1,4 @@
 Partial Public Class Class_KTS
-    Private Const UID_KTS As String = "YOUR_KTS_UID"
-    Private Const pass As String = "YOUR_SHEET_PASSWORD"
     ''' <summary>
     ''' Must match a built-in Excel table style name.
     ''' </summary>

@@ -209,7 +209,7 @@ nach:
             reader.Close()
             command.CommandText = "SELECT * FROM price where article=? and supplier=?"
             command.Parameters.Clear()
-            command.Parameters.AddWithValue("?", article)
+            command.Parameters.AddWithValue("?", GC_DLL.udalit_znaki(article))
             command.Parameters.AddWithValue("?", supplier)
             reader = command.ExecuteReader()      'выполянем запрос и помещаем в кэш
             While reader.Read
@@ -522,7 +522,7 @@ obrab_err:
             command.Connection = con    'указываем команде соединение
             command.CommandText = sql   'передаем апросы команде 
             command.Parameters.AddWithValue("?", sup)
-            command.Parameters.AddWithValue("?", art)
+            command.Parameters.AddWithValue("?", GC_DLL.udalit_znaki(art))
             command.ExecuteNonQuery()   'и выполняем 
             Return True
         End If

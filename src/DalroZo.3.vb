@@ -7,7 +7,7 @@ Partial Public Class DalroZo
         Globals.ThisAddIn.Application.ScreenUpdating = True
     End Sub
 
-    Private Sub Add_Click(sender As System.Object, e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Add_Click(sender As System.Object, e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_add.Click
 
         Dim ws As Microsoft.Office.Interop.Excel.Worksheet = CType(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets("Проект"), Microsoft.Office.Interop.Excel.Worksheet)
         Dim table_KTS As Microsoft.Office.Interop.Excel.ListObject

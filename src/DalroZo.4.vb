@@ -6,7 +6,7 @@ Partial Public Class DalroZo
 #End Region
 #Region " Вид "
 
-    Public Sub vid_SelectionChanged(sender As Object, e As RibbonControlEventArgs)
+    Public Sub vid_SelectionChanged(sender As Object, e As RibbonControlEventArgs) Handles vid.SelectionChanged
         Globals.ThisAddIn.Application.ScreenUpdating = False
         Globals.ThisAddIn.Application.EnableEvents = False
         ' The project sheet must be unprotected for the writes below. It is protected again
@@ -20,7 +20,7 @@ Partial Public Class DalroZo
         For i = 1 To Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").ListObjects("Tabl_KTS").ListRows.Count
             obj_KTS.change_vid(vid.SelectedItem.Label, Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").ListObjects("Tabl_KTS").DataBodyRange(i, 1).value)
         Next
-        Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").Protect( _
+        Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").Protect(pass, _
                                 DrawingObjects:=True, Contents:=True, Scenarios:=True, _
                                 AllowSorting:=True, AllowFiltering:=True)
 
@@ -31,7 +31,7 @@ Partial Public Class DalroZo
 #End Region
 #Region " Работа с КТС "
 
-    Private Sub Btn_delete_Click(sender As Object, e As RibbonControlEventArgs)
+    Private Sub Btn_delete_Click(sender As Object, e As RibbonControlEventArgs) Handles Btn_delete.Click
         Dim sheet_name As String = Globals.ThisAddIn.Application.ActiveSheet.name
         Dim sheet As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets("Проект")
         Globals.ThisAddIn.Application.EnableEvents = False
@@ -85,7 +85,7 @@ Partial Public Class DalroZo
 
         Globals.ThisAddIn.Application.EnableEvents = True
     End Sub
-    Private Sub Btn_change_Click(sender As Object, e As RibbonControlEventArgs)
+    Private Sub Btn_change_Click(sender As Object, e As RibbonControlEventArgs) Handles Btn_change.Click
         Dim sheet_name As String = Globals.ThisAddIn.Application.ActiveSheet.name
         Dim sheet As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets("Проект")
         Dim tabl As Excel.ListObject = sheet.ListObjects("Tabl_KTS")
@@ -116,7 +116,7 @@ Partial Public Class DalroZo
 #End Region
 #Region " Курс валют "
 
-    Private Sub btn_load_kurs_valut_today_Click(sender As Object, e As RibbonControlEventArgs)
+    Private Sub btn_load_kurs_valut_today_Click(sender As Object, e As RibbonControlEventArgs) Handles btn_load_kurs_valut_today.Click
         GetDollar_onDate(Now)
     End Sub
 

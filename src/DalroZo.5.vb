@@ -4,7 +4,7 @@ Imports Microsoft.Office.Tools.Ribbon
 Partial Public Class DalroZo
     Inherits RibbonBase
 
-    Private Sub btn_kurs_vibor_dati_Click(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub btn_kurs_vibor_dati_Click(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles btn_kurs_vibor_dati.Click
         Dim form As New Dialog_date
         ' Preselect the calendar with the date in F3 only when the first sheet carries the
         ' estimate marker in A1 and F3 holds a date.
@@ -20,7 +20,7 @@ Partial Public Class DalroZo
         End If
     End Sub
 
-    Private Sub usd_TextChanged(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub usd_TextChanged(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles usd.TextChanged
         If Not IsNumeric(usd.Text) Then
             ' Non-numeric input resets the box to 0 and writes nothing to the sheet.
             usd.Text = 0
@@ -38,7 +38,7 @@ Partial Public Class DalroZo
 
     End Sub
 
-    Private Sub eur_TextChanged(ByVal sender As Object, ByVal e As RibbonControlEventArgs)
+    Private Sub eur_TextChanged(ByVal sender As Object, ByVal e As RibbonControlEventArgs) Handles eur.TextChanged
         If Not IsNumeric(eur.Text) Then
             eur.Text = 0
             MsgBox("Введите числовое значение")
@@ -55,7 +55,7 @@ Partial Public Class DalroZo
     End Sub
 
     '   ПЕРЕДВИНУТЬ НА 1 ПОЗИЦИЮ ВЛЕВО
-    Private Sub Btn_move_to_left_Click(sender As Object, e As RibbonControlEventArgs)
+    Private Sub Btn_move_to_left_Click(sender As Object, e As RibbonControlEventArgs) Handles Btn_move_to_left.Click
         Dim sheet_name As String = Globals.ThisAddIn.Application.ActiveSheet.name
         Dim Sheet_k As Microsoft.Office.Interop.Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets("Проект")
         Dim table As Microsoft.Office.Interop.Excel.ListObject = Sheet_k.ListObjects("Tabl_KTS")

@@ -9,7 +9,7 @@ Partial Public Class DalroZo
     ''' On the project sheet this moves the selected positions one row down. On any other sheet it
     ''' acts on that sheet's own table or on the position named after the sheet.
     ''' </summary>
-    Private Sub Btn_move_to_right_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Btn_move_to_right_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_move_to_right.Click
         Dim CV1 As String
         CV1 = Globals.ThisAddIn.Application.ActiveSheet.name
         Dim Ws As Worksheet
@@ -67,7 +67,7 @@ Partial Public Class DalroZo
         End If
     End Sub
 
-    Private Sub BtnSettings_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub BtnSettings_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles BtnSettings.Click
         Dim form As New FormSettings
         form.ShowDialog()
     End Sub
@@ -76,7 +76,7 @@ Partial Public Class DalroZo
     ''' Every price in column 7 must be numeric and not below the threshold. Non-numeric prices and
     ''' prices below it get the same message.
     ''' </summary>
-    Private Sub Btn_KP_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Btn_KP_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_KP.Click
         For i = 1 To Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").ListObjects("Tabl_KTS").ListRows.Count
             If Not IsNumeric(Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").ListObjects("Tabl_KTS").DataBodyRange(i, 7).value) Then
                 MsgBox("Заполните поле 'Цена' на листе " & Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").ListObjects("Tabl_KTS").DataBodyRange(i, 1).Value)
@@ -99,7 +99,7 @@ Partial Public Class DalroZo
         End If
     End Sub
 
-    Private Sub Btn_zakaz_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Btn_zakaz_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_zakaz.Click
         If Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").ListObjects("Tabl_KTS").ListRows.Count > 0 Then
             Dim form As New FormZakaz
             form.ShowDialog()
@@ -109,12 +109,12 @@ Partial Public Class DalroZo
         End If
     End Sub
 
-    Private Sub Btn_Find_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Btn_Find_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_Find.Click
         Dim form As New FormFind
         form.ShowDialog()
     End Sub
 
-    Private Sub Btn_copy_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Btn_copy_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_copy.Click
         Dim CV1 As String
         CV1 = Globals.ThisAddIn.Application.ActiveSheet.name
         Dim Ws As Worksheet

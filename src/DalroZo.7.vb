@@ -8,7 +8,7 @@ Imports Microsoft.Office.Interop
 Partial Public Class DalroZo
     Inherits Microsoft.Office.Tools.Ribbon.RibbonBase
 
-    Private Sub Btn_refresh_all_Click(ByVal sender As Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Btn_refresh_all_Click(ByVal sender As Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_refresh_all.Click
         ' Any error jumps to the label inside the final If, shows its text, then falls through so
         ' the Excel settings below are still restored.
         On Error GoTo обработчик

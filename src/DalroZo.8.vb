@@ -5,7 +5,7 @@ Imports Microsoft.Office.Interop.Excel
 Partial Public Class DalroZo
     Inherits Microsoft.Office.Tools.Ribbon.RibbonBase
 
-    Private Sub Btn_nacenka_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Btn_nacenka_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_nacenka.Click
         Dim i As Object
         Dim icount, j As Integer
         Dim check_sheet As Boolean

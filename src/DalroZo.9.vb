@@ -66,19 +66,30 @@ Public Class DalroZo
         dialog.ShowDialog()
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub Btn_enclosures_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_enclosures.Click
+        Dim dialog As New Form_Enclosures
+        dialog.ShowDialog()
+    End Sub
+
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_gant.Click
         ' The schedule is built only when Tabl_KTS on sheet "Проект" has at least one row.
         If Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("Проект").ListObjects("Tabl_KTS").ListRows.Count > 0 Then
-            Dim dialog As FormGant
-            dialog = New FormGant
-            dialog.make_gant()
+            KTS.create_gant()
         Else
             MsgBox("На листе КТС должна быть хотя бы одна позиция")
         End If
 
     End Sub
 
-    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Button2.Click
+    Private Sub Btn_refresh_project_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_refresh_project.Click
+        KTS.refresh_project()
+    End Sub
+
+    Private Sub Btn_analys_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_analys.Click
+        KTS.analys()
+    End Sub
+
+    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Button2.Click, Btn_activate.Click
         Dim dialog As Form_Reg
         dialog = New Form_Reg
         dialog.ShowDialog()
@@ -94,6 +105,12 @@ Public Class DalroZo
         Dim dialog As Form_KV
         dialog = New Form_KV
         ' Show rather than ShowDialog leaves the calculator modeless, so Excel stays usable.
+        dialog.Show()
+    End Sub
+
+    Private Sub Btn_analog_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Btn_analog.Click
+        Dim dialog As Form_analog
+        dialog = New Form_analog
         dialog.Show()
     End Sub
 
@@ -127,26 +144,26 @@ Public Class DalroZo
         myWorksheet.Range("A1").Select()
     End Sub
 
-    Private Sub vid_z_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub vid_z_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles vid_z.Click
         Globals.Ribbons.Ribbon1.vid.SelectedItemIndex = 0
         ' The handler is called directly so the view switches right after the index is set.
         vid_SelectionChanged(Nothing, Nothing)
     End Sub
 
-    Private Sub vid_p_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub vid_p_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles vid_p.Click
 
         Globals.Ribbons.Ribbon1.vid.SelectedItemIndex = 1
         vid_SelectionChanged(Nothing, Nothing)
 
     End Sub
 
-    Private Sub vid_zp_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub vid_zp_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles vid_zp.Click
         Globals.Ribbons.Ribbon1.vid.SelectedItemIndex = 2
         vid_SelectionChanged(Nothing, Nothing)
 
     End Sub
 
-    Private Sub vid_all_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub vid_all_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles vid_all.Click
         Globals.Ribbons.Ribbon1.vid.SelectedItemIndex = 4
         vid_SelectionChanged(Nothing, Nothing)
 
@@ -212,7 +229,7 @@ Public Class DalroZo
         Globals.ThisAddIn.Application.ActiveSheet.rows(masr(1) + 1 & ":" & masr(i) + 1).select()
     End Sub
 
-    Private Sub vid_stat_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs)
+    Private Sub vid_stat_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles vid_stat.Click
         Globals.Ribbons.Ribbon1.vid.SelectedItemIndex = 3
         vid_SelectionChanged(Nothing, Nothing)
     End Sub

@@ -314,6 +314,7 @@ Public Class Dialog_margin
 
         If Math.Round(ust_nacenka1, 3) < Math.Round(ob_min_nacenka, 3) Then
             MsgBox("Наценка не может быть меньше минимальной")
+            enable_events = True
             Return
         End If
 

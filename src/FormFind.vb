@@ -152,7 +152,7 @@ Public Class FormFind
     Function proverka_tek_list_element_kts() As Boolean
 
         Dim worksheet_current As Excel.Worksheet
-        Dim workbook_NS As Excel.Workbook
+        Dim workbook_NS As Excel.Worksheet
         Dim all_element_list As Microsoft.Office.Interop.Excel.ListObject
 
         worksheet_current = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet

@@ -10,7 +10,7 @@ Partial Public Class FormSettings
         Return value.Replace("'", "''")
     End Function
 
-    Private Sub BTN_DK_Delete_from_BD_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BTN_DK_Delete_from_BD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BTN_DK_Delete_from_BD.Click
 
         Dim t_login As New Dialog_enter_pass
         Dim cbd As New Class_access_bd

@@ -4,7 +4,7 @@ Partial Public Class FormSettings
     ''' <summary>
     ''' Writes only the markup fields. The other tabs have their own save buttons.
     ''' </summary>
-    Private Sub Btn_nacenka_save_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_nacenka_save_Click(sender As Object, e As EventArgs) Handles Btn_nacenka_save.Click
         Dim sett As New SettingsDalroZo
         sett.nacenka_def = Nacenka_def.Value
         sett.nacenka_rek = Nacenka_rek.Value
@@ -16,13 +16,114 @@ Partial Public Class FormSettings
         End If
         sett.Save()
     End Sub
-    Private Sub Button11_Click(sender As Object, e As EventArgs)
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Btn_redaktor_BD.Click
 
         Dim R_R As New Form_Load_DB
         R_R.Show()
     End Sub
 
-    Private Sub Btn_reset_Click(sender As Object, e As EventArgs)
+    Private Sub FormSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Call load_settings()
+    End Sub
+
+    ''' <summary>
+    ''' Fills every tab from the saved settings: the reverse of the save buttons.
+    ''' </summary>
+    Sub load_settings()
+        Dim sett As New SettingsDalroZo
+        ' Вкладка Данные компании: список организаций из БД, затем сохраненные значения
+        Dim C_bd As New Class_access_bd
+        If Not IsNothing(C_bd.connect_to_bd("Price", True, "", "")) Then
+            Dim dtTable As DataTable = C_bd.read_on_zapros("select company from company order by company")
+            DK_nazvanie_organizacii.Items.Clear()
+            If Not IsNothing(dtTable) Then
+                For Each item In dtTable.Rows
+                    DK_nazvanie_organizacii.Items.Add(item.Item(0).ToString)
+                Next
+            End If
+            C_bd.connect_close()
+        End If
+        DK_nazvanie_organizacii.Text = sett.DK_nazvanie_organizacii
+        DK_logotip.Text = sett.DK_logotip
+        DK_adres.Text = sett.DK_adres
+        DK_telephone.Text = sett.DK_telephone
+        DK_email.Text = sett.DK_email
+        DK_cite.Text = sett.DK_cite
+        DK_inn.Text = sett.DK_inn
+        DK_kpp.Text = sett.DK_kpp
+        DK_nazvanie_banka.Text = sett.DK_nazvanie_banka
+        DK_rschet.Text = sett.DK_rschet
+        DK_kschet.Text = sett.DK_kschet
+        DK_bik.Text = sett.DK_bik
+        DK_podpisant_doljnost.Text = sett.DK_podpisant_doljnost
+        DK_podpisant.Text = sett.DK_podpisant
+        DK_Ruk_s_pravom_podpis.Checked = sett.DK_Ruk_s_pravom_podpis
+        ' Вкладка Примечания КП
+        TKP_Prim1.Checked = sett.TKP_Prim_on1
+        TKP_Prim2.Checked = sett.TKP_Prim_on2
+        TKP_Prim3.Checked = sett.TKP_Prim_on3
+        TKP_Prim4.Checked = sett.TKP_Prim_on4
+        TKP_Prim5.Checked = sett.TKP_Prim_on5
+        TKP_Prim6.Checked = sett.TKP_Prim_on6
+        TKP_Prim7.Checked = sett.TKP_Prim_on7
+        TKP_Prim8.Checked = sett.TKP_Prim_on8
+        TKP_Prim9.Checked = sett.TKP_Prim_on9
+        TKP_Prim10.Checked = sett.TKP_Prim_on10
+        TKP_Prim_znach3.Text = sett.TKP_Prim3
+        TKP_Prim_znach4.Text = sett.TKP_Prim4
+        TKP_Prim_znach5.Text = sett.TKP_Prim5
+        TKP_Prim_znach6.Text = sett.TKP_Prim6
+        TKP_Prim_znach7.Text = sett.TKP_Prim7
+        TKP_Prim_znach8.Text = sett.TKP_Prim8
+        TKP_Prim_znach9.Text = sett.TKP_Prim9
+        TKP_Prim_znach10.Text = sett.TKP_Prim10
+        ' Вкладка ТКП
+        TKP_Proekt.Checked = sett.TKP_Proekt
+        TKP_SR_price_for_poz.Checked = sett.TKP_Proekt_cena_za_poz
+        TKP_SR_article.Checked = sett.TKP_Proekt_article
+        TKP_SR_group.Checked = sett.TKP_Proekt_group
+        TKP_Specification.Checked = sett.TKP_Spec
+        TKP_SPEC_obsh_stoimost.Checked = sett.TKP_Spec_obsh_stoimost
+        TKP_SPEC_price_for_poz.Checked = sett.TKP_Spec_cena_za_poz
+        TKP_SPEC_supplier.Checked = sett.TKP_Spec_supplier
+        TKP_SPEC_article.Checked = sett.TKP_Spec_article
+        TKP_SPEC_kolvo.Checked = sett.TKP_Spec_kolvo
+        TKP_skrit_raboti_v_mater.Checked = sett.TKP_skrit_raboti_v_mater
+        TKP_raboti_odnoy_poz.Checked = sett.TKP_raboti_odnoy_poz
+        TKP_naimenovanie_rabot.Text = sett.TKP_raboti_odnoy_poz_naimen
+        TKP_procent_rabot.Value = sett.TKP_raboti_odnoy_poz_procent
+        TKP_pokaz_kommen.Checked = sett.TKP_show_comments
+        TKP_grup_odinak_poz.Checked = sett.TKP_group_odinak_poz
+        ' Вкладка Запрос счетов
+        ZS_po_statusu.Checked = sett.ZS_po_statusu
+        ZS_dlya_vseh.Checked = Not sett.ZS_po_statusu
+        ZS_izmenit_status_poziciy.Checked = sett.ZS_izmenit_status_poziciy
+        ZS_status_from.Text = sett.ZS_status_from
+        ZS_status_to.Text = sett.ZS_status_to
+        ZS_Grup_suppliers.Checked = sett.ZS_Grup_suppliers
+        ' Вкладка Форматирование обмен
+        ON_pokazivat_name_file_in_kolontitul.Checked = sett.ON_pokazivat_name_file_in_kolontitul
+        ON_pokazivat_blok_reklami.Checked = sett.ON_pokazivat_blok_reklami
+        ' Вкладка Наценка
+        Nacenka_def.Value = sett.nacenka_def
+        Nacenka_rek.Value = sett.nacenka_rek
+        Nacenka_min.Value = sett.nacenka_min
+        Nacenka_po_tarifu.Checked = sett.Nacenka_po_tarifu
+        ' Вкладка База данных
+        ON_full_path_bd.Text = sett.full_path_bd
+        BD_local_BD.Checked = sett.BD_ispolzovat_local_BD
+        ' Вкладка Смета
+        Smeta_popr_koef.Value = sett.Smeta_popr_koef
+        Smeta_resurs_article.Text = sett.Smeta_resurs_article
+        Smeta_resurs_supplier.Text = sett.Smeta_resurs_supplier
+        Smeta_resurs_from_bd.Checked = sett.Smeta_resurs_from_bd
+        Smeta_skidka_ot_tarifa.Value = sett.Smeta_skidka_ot_tarifa
+        Smeta_resurs_naimen.Text = sett.Smeta_resurs_naimen
+        Smeta_resurs_ed_izm.Text = sett.Smeta_resurs_ed_izm
+        Smeta_resurs_cena_res.Value = sett.Smeta_resurs_cena_res
+    End Sub
+
+    Private Sub Btn_reset_Click(sender As Object, e As EventArgs) Handles Btn_reset.Click
         ' Only Yes resets. No and Cancel both leave the settings untouched.
         If MsgBox("Сбросить настройки?", MsgBoxStyle.YesNoCancel, "Сброс настроек") = vbYes Then
             Dim sett As New SettingsDalroZo
@@ -31,12 +132,12 @@ Partial Public Class FormSettings
         End If
     End Sub
 
-    Private Sub Btn_admin_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_admin_Click(sender As Object, e As EventArgs) Handles Btn_admin.Click
         Dim FA As New Form_admins
         FA.ShowDialog()
     End Sub
 
-    Private Sub Btn_prim_save_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_prim_save_Click(sender As Object, e As EventArgs) Handles Btn_prim_save.Click
         Dim sett As New SettingsDalroZo
         sett.TKP_Prim_on1 = TKP_Prim1.Checked
         sett.TKP_Prim_on2 = TKP_Prim2.Checked
@@ -94,7 +195,7 @@ Partial Public Class FormSettings
         End While
     End Sub
 
-    Private Sub Btn_connect_BD_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_connect_BD_Click(sender As Object, e As EventArgs) Handles Btn_connect_BD.Click
         Dim F_connect As New Form_connect_BD
         F_connect.ShowDialog()
         ' The settings object is created after the connection dialog closes, so the path and
@@ -140,7 +241,7 @@ Partial Public Class FormSettings
         End If
     End Sub
 
-    Private Sub Btn_ZS_save_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_ZS_save_Click(sender As Object, e As EventArgs) Handles Btn_ZS_save.Click
         Dim sett As New SettingsDalroZo
         sett.ZS_po_statusu = ZS_po_statusu.Checked
         sett.ZS_izmenit_status_poziciy = ZS_izmenit_status_poziciy.Checked
@@ -150,7 +251,7 @@ Partial Public Class FormSettings
         sett.Save()
     End Sub
 
-    Private Sub Btn_FO_save_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_FO_save_Click(sender As Object, e As EventArgs) Handles Btn_FO_save.Click
         Dim sett As New SettingsDalroZo
         sett.ON_pokazivat_name_file_in_kolontitul = ON_pokazivat_name_file_in_kolontitul.Checked
         sett.ON_pokazivat_blok_reklami = ON_pokazivat_blok_reklami.Checked
@@ -161,7 +262,7 @@ Partial Public Class FormSettings
     ''' Dumps the stored connection and registration values into Log2. The first line assigns rather
     ''' than appends, so each click replaces the previous output.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim sett As New SettingsDalroZo
         Log2.Text = "Организация " & sett.DK_nazvanie_organizacii & vbNewLine
         Log2.Text = Log2.Text & "Путь к папке " & sett.full_path_folder & vbNewLine
@@ -177,7 +278,7 @@ Partial Public Class FormSettings
     ''' A local database needs no connection dialog, so the connect button is locked while this
     ''' option is checked.
     ''' </summary>
-    Private Sub BD_local_BD_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub BD_local_BD_CheckedChanged(sender As Object, e As EventArgs) Handles BD_local_BD.CheckedChanged
         If BD_local_BD.Checked = True Then
             Btn_connect_BD.Enabled = False
         Else
@@ -189,7 +290,7 @@ Partial Public Class FormSettings
     ''' Saves every tab in one Save call, including the company details and the database path, which
     ''' have no separate save button here.
     ''' </summary>
-    Private Sub Btn_poumolch_all_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_poumolch_all_Click(sender As Object, e As EventArgs) Handles Btn_poumolch_all.Click
         Dim sett As New SettingsDalroZo
         ' Runs first for the same reason as in the note save: the note texts read further down
         ' must already be stripped.
@@ -293,7 +394,7 @@ Partial Public Class FormSettings
         sett.Save()
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim sett As New SettingsDalroZo
         sett.Smeta_popr_koef = Smeta_popr_koef.Value
         sett.Smeta_resurs_article = Smeta_resurs_article.Text
@@ -306,12 +407,12 @@ Partial Public Class FormSettings
         sett.Save()
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Dim FRS As New Form_Redaktor_Smet
         FRS.ShowDialog()
     End Sub
 
-    Private Sub Btn_TKP_save_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_TKP_save_Click(sender As Object, e As EventArgs) Handles Btn_TKP_save.Click
         Dim sett As New SettingsDalroZo
         sett.TKP_Proekt = TKP_Proekt.Checked
         sett.TKP_Proekt_cena_za_poz = TKP_SR_price_for_poz.Checked
@@ -336,7 +437,7 @@ Partial Public Class FormSettings
     ''' Showing comments and grouping identical positions exclude each other. Checking one unchecks
     ''' and locks the other. Unchecking it fires the other handler, which re-enables this box.
     ''' </summary>
-    Private Sub TKP_pokaz_kommen_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub TKP_pokaz_kommen_CheckedChanged(sender As Object, e As EventArgs) Handles TKP_pokaz_kommen.CheckedChanged
         If TKP_pokaz_kommen.Checked = True Then
             TKP_grup_odinak_poz.Enabled = False
             TKP_grup_odinak_poz.Checked = False
@@ -345,7 +446,7 @@ Partial Public Class FormSettings
         End If
     End Sub
 
-    Private Sub TKP_grup_odinak_poz_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub TKP_grup_odinak_poz_CheckedChanged(sender As Object, e As EventArgs) Handles TKP_grup_odinak_poz.CheckedChanged
         If TKP_grup_odinak_poz.Checked = True Then
             TKP_pokaz_kommen.Enabled = False
             TKP_pokaz_kommen.Checked = False
@@ -358,7 +459,7 @@ Partial Public Class FormSettings
     ''' The single-position works option is available only while works are hidden inside materials.
     ''' Its name and percent fields are enabled only when both boxes are checked.
     ''' </summary>
-    Private Sub TKP_skrit_raboti_v_mater_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub TKP_skrit_raboti_v_mater_CheckedChanged(sender As Object, e As EventArgs) Handles TKP_skrit_raboti_v_mater.CheckedChanged
         TKP_raboti_odnoy_poz.Enabled = TKP_skrit_raboti_v_mater.Checked
         If TKP_skrit_raboti_v_mater.Checked = True Then
             If TKP_raboti_odnoy_poz.Checked = True Then
@@ -371,7 +472,7 @@ Partial Public Class FormSettings
         End If
     End Sub
 
-    Private Sub TKP_raboti_odnoy_poz_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub TKP_raboti_odnoy_poz_CheckedChanged(sender As Object, e As EventArgs) Handles TKP_raboti_odnoy_poz.CheckedChanged
         TKP_naimenovanie_rabot.Enabled = TKP_raboti_odnoy_poz.Checked
         TKP_procent_rabot.Enabled = TKP_raboti_odnoy_poz.Checked
     End Sub
@@ -380,7 +481,7 @@ Partial Public Class FormSettings
     ''' Specification and Project cannot both be off. Unchecking Specification checks Project, and
     ''' the Project handler does the reverse, so at least one stays checked.
     ''' </summary>
-    Private Sub TKP_Specification_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub TKP_Specification_CheckedChanged(sender As Object, e As EventArgs) Handles TKP_Specification.CheckedChanged
         TKP_SPEC_price_for_poz.Enabled = TKP_Specification.Checked
         TKP_SPEC_article.Enabled = TKP_Specification.Checked
         TKP_SPEC_kolvo.Enabled = TKP_Specification.Checked
@@ -415,7 +516,7 @@ Partial Public Class FormSettings
         End If
     End Sub
 
-    Private Sub TKP_Proekt_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub TKP_Proekt_CheckedChanged(sender As Object, e As EventArgs) Handles TKP_Proekt.CheckedChanged
         TKP_SR_price_for_poz.Enabled = TKP_Proekt.Checked
         TKP_SR_article.Enabled = TKP_Proekt.Checked
         TKP_SR_group.Enabled = TKP_Proekt.Checked
@@ -428,7 +529,7 @@ Partial Public Class FormSettings
     ''' Showing the article forces the supplier column on and locks it. Unchecking the article only
     ''' unlocks supplier and leaves its checked state as it is.
     ''' </summary>
-    Private Sub TKP_SPEC_article_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub TKP_SPEC_article_CheckedChanged(sender As Object, e As EventArgs) Handles TKP_SPEC_article.CheckedChanged
         If TKP_SPEC_article.Checked = True Then
             TKP_SPEC_supplier.Checked = True
             TKP_SPEC_supplier.Enabled = False
@@ -437,7 +538,7 @@ Partial Public Class FormSettings
         End If
     End Sub
 
-    Private Sub Btn_prices_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_prices_Click(sender As Object, e As EventArgs) Handles Btn_prices.Click
         Dim F_price As New Form_Info_price
         F_price.ShowDialog()
     End Sub
@@ -457,7 +558,7 @@ Partial Public Class FormSettings
     ''' index. For example, with items "A", "B", "A" and index 2 selected, doljnost1 = 2, so the
     ''' second row returned for "A" is used.
     ''' </summary>
-    Private Sub DK_nazvanie_organizacii_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub DK_nazvanie_organizacii_SelectedIndexChanged(sender As Object, e As EventArgs) Handles DK_nazvanie_organizacii.SelectedIndexChanged
         Dim C_bd As New Class_access_bd
         If IsNothing(C_bd.connect_to_bd("Price", True, "", "")) = False Then
             Dim dtTable As DataTable
@@ -500,7 +601,7 @@ Partial Public Class FormSettings
     End Sub
 
 
-    Private Sub Btn_DK_Add_to_BD_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_DK_Add_to_BD_Click(sender As Object, e As EventArgs) Handles Btn_DK_Add_to_BD.Click
 
         Dim DE As New Dialog_enter_pass
         Dim C_bd As New Class_access_bd

@@ -122,7 +122,7 @@ Partial Public Class FormTKP
                                         ' After a failed output these decrements cancel the
                                         ' increments, so the next appendix reuses the same number
                                         ' and variant.
-                                        kolvo_prilojeniy = kolvo_prilojeniy - 1
+                                        nomer_prilojeniya = nomer_prilojeniya - 1
                                         prilojenie = prilojenie - 1
                                         nomer_prilojeniya_SR_variatsiya = nomer_prilojeniya_SR_variatsiya - 1
                                     End If
@@ -148,7 +148,7 @@ Partial Public Class FormTKP
                                                     End If
                                                     'вызываем вывод в отчет
                                                     If make_specification(ya2, prilojenie, CStr(nomer_prilojeniya_tip_str) & "." & nomer_prilojeniya_SR_variatsiya, False) = False Then
-                                                        kolvo_prilojeniy = kolvo_prilojeniy - 1
+                                                        nomer_prilojeniya = nomer_prilojeniya - 1
                                                         prilojenie = prilojenie - 1
                                                         nomer_prilojeniya_SR_variatsiya = nomer_prilojeniya_SR_variatsiya - 1
                                                     End If
@@ -182,7 +182,7 @@ Partial Public Class FormTKP
                                 nomer_prilojeniya = nomer_prilojeniya + 1
                                 'вызываем вывод в отчет
                                 If make_specification(nomer_tek_str_S, prilojenie, CStr(nomer_tek_str_S), False) = False Then
-                                    kolvo_prilojeniy = kolvo_prilojeniy - 1
+                                    nomer_prilojeniya = nomer_prilojeniya - 1
                                     prilojenie = prilojenie - 1
                                 End If
 
@@ -200,7 +200,7 @@ Partial Public Class FormTKP
         End If
 
         'Рисуем примечания для КТС
-        primechaniya_kts(nomer_posledney_stroki_PRIMECHANIYA, kolvo_prilojeniy)
+        primechaniya_kts(nomer_posledney_stroki_PRIMECHANIYA, nomer_prilojeniya)
     End Sub
 
     Sub make_detalizaciya_1_list()
@@ -259,5 +259,95 @@ Partial Public Class FormTKP
             End If
         Next
 
+    End Sub
+
+    Sub TKP_obsh_tabl_price_group()
+        TKP_obsh_tabl_vivod(True, True)
+    End Sub
+
+    Sub TKP_obsh_tabl_price()
+        TKP_obsh_tabl_vivod(True, False)
+    End Sub
+
+    Sub TKP_obsh_tabl_group()
+        TKP_obsh_tabl_vivod(False, True)
+    End Sub
+
+    Sub TKP_obsh_tabl()
+        TKP_obsh_tabl_vivod(False, False)
+    End Sub
+
+    ''' <summary>
+    ''' Сводная таблица проекта на листе WS_KP: видимые строки Tabl_KTS, группа которых не начинается с "!".
+    ''' s_cenoy - цена и стоимость каждой позиции; s_gruppoy - позиции одной группы (столбец 9) идут
+    ''' вместе под ее названием с номерами "группа.вариант", как приложения.
+    ''' </summary>
+    Sub TKP_obsh_tabl_vivod(ByVal s_cenoy As Boolean, ByVal s_gruppoy As Boolean)
+        nomer_tek_str = 1
+        shapka_spec(WS_KP, "Коммерческое предложение")
+        Dim nomer_pervoy As Integer = nomer_tek_str + 2
+        Dim stolbez As String = If(s_cenoy, "F", "D")
+        Dim zagolovki() As String = {"№ п.п.", "Артикул", "Наименование", "Кол-во", "Цена без НДС, руб.", "Стоимость без НДС, руб."}
+        For j = 0 To If(s_cenoy, 5, 3)
+            WS_KP.Cells(nomer_pervoy, j + 1).Value = zagolovki(j)
+        Next
+        Dim sheet_proekt As Object = WB_raschet.Sheets("Проект")
+        Dim kluch = Function(n As Integer) If(s_gruppoy, CStr(list_KTS.DataBodyRange(n, 9).Value), CStr(n))
+        Dim kluchi As New List(Of String)
+        Dim nomer As Integer = nomer_pervoy
+        Dim summa As Double = 0
+        For i = 1 To list_KTS.ListRows.Count
+            If sheet_proekt.rows(i + 5).Rowheight <> 0 And Mid(CStr(list_KTS.DataBodyRange(i, 9).Value), 1, 1) <> "!" And Not kluchi.Contains(kluch(i)) Then
+                kluchi.Add(kluch(i))
+                If s_gruppoy And kluch(i) <> "" Then
+                    nomer = nomer + 1
+                    WS_KP.Cells(nomer, 3).Value = kluch(i)
+                    WS_KP.Cells(nomer, 3).Font.Bold = True
+                End If
+                Dim variaciya As Integer = 0
+                For j = i To list_KTS.ListRows.Count
+                    If sheet_proekt.rows(j + 5).Rowheight <> 0 And kluch(j) = kluch(i) Then
+                        variaciya = variaciya + 1
+                        nomer = nomer + 1
+                        If s_gruppoy Then WS_KP.Cells(nomer, 1).Value = kluchi.Count & "." & variaciya Else WS_KP.Cells(nomer, 1).Value = kluchi.Count
+                        WS_KP.Cells(nomer, 2).Value = list_KTS.DataBodyRange(j, 1).Value
+                        WS_KP.Cells(nomer, 3).Value = list_KTS.DataBodyRange(j, 2).Value
+                        WS_KP.Cells(nomer, 4).Value = list_KTS.DataBodyRange(j, 3).Value
+                        If s_cenoy Then
+                            WS_KP.Cells(nomer, 5).Value = list_KTS.DataBodyRange(j, 6).Value
+                            WS_KP.Cells(nomer, 6).Value = list_KTS.DataBodyRange(j, 7).Value
+                        End If
+                        summa = summa + to_dbl(list_KTS.DataBodyRange(j, 7).Value)
+                    End If
+                Next
+            End If
+        Next
+        If Not SR_article.Checked Then
+            For i = nomer_pervoy To nomer
+                WS_KP.Range("B" & i).Value = WS_KP.Range("C" & i).Value
+                WS_KP.Range("B" & i & ":C" & i).MergeCells = True
+            Next
+        End If
+        If SR_obsh_stoimost.Checked Then
+            Dim itogi() As String = {"Итого без НДС, руб.:", "НДС 18%, руб.:", "Итого с НДС, руб.:"}
+            Dim znacheniya() As Double = {summa, summa * 0.18, summa * 1.18}
+            For k = 0 To 2
+                nomer = nomer + 1
+                WS_KP.Range("A" & nomer & ":" & Chr(Asc(stolbez) - 1) & nomer).MergeCells = True
+                WS_KP.Cells(nomer, 1).Value = itogi(k)
+                WS_KP.Cells(nomer, 1).HorizontalAlignment = XlHAlign.xlHAlignRight
+                WS_KP.Range(stolbez & nomer).Value = znacheniya(k)
+            Next
+            WS_KP.Rows(nomer).Font.Bold = True
+            WS_KP.Range(stolbez & nomer - 2 & ":" & stolbez & nomer).NumberFormat = "#,##0.00"
+        End If
+        WS_KP.Columns("A:A").ColumnWidth = 6
+        WS_KP.Columns("B:B").ColumnWidth = 11
+        WS_KP.Columns("C:C").ColumnWidth = 60
+        WS_KP.Columns("D:D").ColumnWidth = 8
+        WS_KP.Columns("E:F").ColumnWidth = 15
+        WS_KP.Range("E" & nomer_pervoy + 1 & ":F" & nomer).NumberFormat = "#,##0.00"
+        make_format(nomer_pervoy, nomer, stolbez, WS_KP)
+        nomer_posledney_stroki_PRIMECHANIYA = nomer
     End Sub
 End Class

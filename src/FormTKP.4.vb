@@ -94,6 +94,7 @@ Partial Public Class FormTKP
                         array_spec(nomer_odinak_stroki, 3) = CStr(WB_raschet.Worksheets(name_list).range("C" & 5 + i).value)
                         array_spec(nomer_odinak_stroki, 4) = to_dbl(WB_raschet.Worksheets(name_list).range("D" & 5 + i).value)
                         array_spec(nomer_odinak_stroki, 5) = CStr(WB_raschet.Worksheets(name_list).range("E" & 5 + i).value)
+                        array_spec(nomer_odinak_stroki, 6) = CStr(WB_raschet.Worksheets(name_list).range("R" & 5 + i).value)
                         array_spec(nomer_odinak_stroki, 7) = to_dbl(WB_raschet.Worksheets(name_list).range("O" & 5 + i).value)
 
 
@@ -116,6 +117,7 @@ Partial Public Class FormTKP
                 WS_KP_spec.Range("F" & nomer_pervoy_strok + i).Value = array_spec(i, 5)
                 WS_KP_spec.Range("P" & nomer_pervoy_strok + i).Value = array_spec(i, 7)
                 WS_KP_spec.Range("Q" & nomer_pervoy_strok + i).Value = array_spec(i, 8)
+                WS_KP_spec.Range("S" & nomer_pervoy_strok + i).Value = array_spec(i, 6)
             Next
 
             nomer_poslednei_stroki = nomer_odinak_stroki + nomer_pervoy_strok
@@ -160,21 +162,22 @@ Partial Public Class FormTKP
 
 
         If skrit_raboti_v_mater.Checked = True Then
-            Dim kol_vo_strok_v_tebl_KC As Integer = 0
+            Dim kol_vo_strok_v_tebl_KC As Double = 0
 
             Tabl_KC = WB_raschet.Sheets(name_list).ListObjects("Tabl_" & name_list)
-            ' Labour rows are deleted from the bottom up, so the rows still to be visited do not
-            ' shift.
             For i = Tabl_KC.ListRows.Count To 1 Step -1
                 If Tabl_KC.DataBodyRange(i, 18).Value = "Трудовой" Then
                     ' This sums column 16 of the labour rows, which is a money amount and not a
                     ' row count.
                     kol_vo_strok_v_tebl_KC = kol_vo_strok_v_tebl_KC + Tabl_KC.DataBodyRange(i, 16).Value
-                    WS_KP_spec.Rows(nomer_pervoy_strok + i).Delete
-                    nomer_poslednei_stroki = nomer_poslednei_stroki - 1
-
                 End If
-
+            Next
+            ' Labour rows are found on the report by their resource type (column S), from the bottom up.
+            For i = nomer_poslednei_stroki To nomer_pervoy_strok + 1 Step -1
+                If WS_KP_spec.Cells(i, 19).Value = "Трудовой" Then
+                    WS_KP_spec.Rows(i).Delete
+                    nomer_poslednei_stroki = nomer_poslednei_stroki - 1
+                End If
             Next
             Dim summa_extra_rabot_s_kol_vo_strok As Object
 
@@ -300,10 +303,10 @@ Partial Public Class FormTKP
 
         End If
         If SPEC_article.Checked = False Then
-            WS_KP_spec.Range("B" & nomer_pervoy_strok & ":B" & nomer_poslednei_stroki).ClearContents
             For i = nomer_pervoy_strok To nomer_poslednei_stroki Step 1
                 ' With the article hidden, B is merged with C on each row so the name spans both
-                ' columns.
+                ' columns; the merge keeps B, so the name goes there first.
+                WS_KP_spec.Range("B" & i).Value = WS_KP_spec.Range("C" & i).Value
                 WS_KP_spec.Range("B" & i & ":C" & i).MergeCells = True
             Next
 
@@ -391,7 +394,7 @@ Partial Public Class FormTKP
 
 
         If odin_list = True Then
-            primechaniya_spec(nomer_poslednei_stroki - 4)
+            primechaniya_spec(nomer_poslednei_stroki)
 
             kolontituli_odnogo_lista()
         Else
@@ -407,5 +410,126 @@ Partial Public Class FormTKP
 #Enable Warning BC42016 ' Преобразование "Object" в "String".
     End Function
 
+    ''' <summary>
+    ''' Шапка отчета с nomer_tek_str: заголовок с номером и датой КП (B21, B22 листа настроек), затем
+    ''' данные о проекте (строки 23-27, у которых в столбце C стоит флажок). nomer_tek_str остается на последней строке.
+    ''' </summary>
+    Sub shapka_spec(Optional ByVal list As Excel.Worksheet = Nothing, Optional ByVal zagolovok As String = "Спецификация")
+        If list Is Nothing Then list = WS_KP_spec
+        If worksheet_set.Cells(21, 3).Value AndAlso CStr(worksheet_set.Cells(21, 2).Value) <> "" Then zagolovok = zagolovok & " № " & worksheet_set.Cells(21, 2).Value
+        If worksheet_set.Cells(22, 3).Value AndAlso CStr(worksheet_set.Cells(22, 2).Value) <> "" Then zagolovok = zagolovok & " от " & worksheet_set.Cells(22, 2).Value
+        list.Cells(nomer_tek_str, 3).Value = zagolovok
+        shrift(list.Cells(nomer_tek_str, 3), 121)
+        list.Cells(nomer_tek_str, 3).Font.Bold = True
+        nomer_tek_str = nomer_tek_str + 1
+        For stroka = 23 To 27
+            If worksheet_set.Cells(stroka, 3).Value AndAlso CStr(worksheet_set.Cells(stroka, 2).Value) <> "" Then
+                nomer_tek_str = nomer_tek_str + 1
+                list.Cells(nomer_tek_str, 2).Value = worksheet_set.Cells(stroka, 1).Value & ":"
+                list.Cells(nomer_tek_str, 3).Value = worksheet_set.Cells(stroka, 2).Value
+                shrift(list.Range("B" & nomer_tek_str & ":C" & nomer_tek_str), 122)
+            End If
+        Next
+    End Sub
 
+    ''' <summary>
+    ''' Таблица строк pervaya..poslednyaya до столбца stolbez: сетка, шрифт "Данные в таблице" (строка 123),
+    ''' строка заголовка жирная, по центру, с серой заливкой.
+    ''' </summary>
+    Sub make_format(ByVal pervaya As Integer, ByVal poslednyaya As Integer, ByVal stolbez As String, Optional ByVal list As Excel.Worksheet = Nothing)
+        If list Is Nothing Then list = WS_KP_spec
+        shrift(list.Range("A" & pervaya & ":" & stolbez & poslednyaya), 123)
+        list.Range("A" & pervaya & ":" & stolbez & poslednyaya).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
+        list.Range("A" & pervaya & ":" & stolbez & poslednyaya).Borders.Weight = Excel.XlBorderWeight.xlThin
+        With list.Range("A" & pervaya & ":" & stolbez & pervaya)
+            .Font.Bold = True
+            .HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
+            .VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
+            .Interior.Color = RGB(217, 217, 217)
+        End With
+    End Sub
+
+    ' Шрифт из строки stroka листа настроек (120-124: название, размер, цвет, жирный, курсив)
+    Sub shrift(ByVal diapazon As Excel.Range, ByVal stroka As Integer)
+        If CStr(worksheet_set.Cells(stroka, 2).Value) <> "" Then diapazon.Font.Name = worksheet_set.Cells(stroka, 2).Value
+        If to_dbl(worksheet_set.Cells(stroka, 3).Value) > 0 Then diapazon.Font.Size = to_dbl(worksheet_set.Cells(stroka, 3).Value)
+        If worksheet_set.Cells(stroka, 5).Value Then diapazon.Font.Bold = True
+        If worksheet_set.Cells(stroka, 6).Value Then diapazon.Font.Italic = True
+    End Sub
+
+    Sub primechaniya_kts(ByVal nomer_stroki As Integer, ByVal kolvo As Integer)
+        primechaniya(WS_KP, nomer_stroki, kolvo)
+    End Sub
+
+    Sub primechaniya_spec(ByVal nomer_stroki As Integer)
+        primechaniya(WS_KP_spec, nomer_stroki, -1)
+    End Sub
+
+    ''' <summary>
+    ''' Примечания под таблицей, кончающейся строкой nomer_stroki: 1 курс валют (B148), 2 количество
+    ''' приложений kolvo (D148, не выводится при kolvo меньше 0), 3-10 тексты строк 151-158 (флажок в E),
+    ''' затем подпись (B83, B84), если C83.
+    ''' </summary>
+    Sub primechaniya(ByVal list As Excel.Worksheet, ByVal nomer_stroki As Integer, ByVal kolvo As Integer)
+        If nomer_stroki < 1 Then Exit Sub
+        Dim teksti As New List(Of String)
+        If worksheet_set.Cells(148, 2).Value Then teksti.Add(TKP_Prim_tip1.Text & ": USD - " & worksheet_set.Cells(4, 3).Value & " руб., EUR - " & worksheet_set.Cells(5, 3).Value & " руб. (" & worksheet_set.Cells(3, 6).Value & ")")
+        If worksheet_set.Cells(148, 4).Value AndAlso kolvo >= 0 Then teksti.Add(TKP_Prim_tip2.Text & ": " & kolvo)
+        For stroka = 151 To 158
+            If worksheet_set.Cells(stroka, 5).Value AndAlso CStr(worksheet_set.Cells(stroka, 3).Value) <> "" Then teksti.Add(worksheet_set.Cells(stroka, 3).Value)
+        Next
+        nomer_stroki = nomer_stroki + 2
+        If teksti.Count > 0 Then
+            list.Cells(nomer_stroki, 3).Value = "Примечания:"
+            list.Cells(nomer_stroki, 3).Font.Bold = True
+            For n = 1 To teksti.Count
+                list.Cells(nomer_stroki + n, 2).Value = n & "."
+                list.Cells(nomer_stroki + n, 3).Value = teksti(n - 1)
+            Next
+            shrift(list.Range("B" & nomer_stroki & ":C" & nomer_stroki + teksti.Count), 124)
+            nomer_stroki = nomer_stroki + teksti.Count + 2
+        End If
+        If worksheet_set.Cells(83, 3).Value Then
+            list.Cells(nomer_stroki, 2).Value = worksheet_set.Cells(83, 2).Value
+            list.Cells(nomer_stroki, 3).Value = "______________________ / " & worksheet_set.Cells(84, 2).Value & " /"
+        End If
+    End Sub
+
+    Sub kolontituli_pervogo_lista()
+        kolontituli(WS_KP, True, "Коммерческое предложение")
+    End Sub
+
+    Sub kolontituli_odnogo_lista()
+        kolontituli(WS_KP_spec, True, "Спецификация" & Chr(10) & "к коммерческому предложению")
+    End Sub
+
+    Sub kolontituli_vtorih_listov()
+        kolontituli(WS_KP_spec, False, "Приложение №" & nomer_prilojeniya & Chr(10) & "к коммерческому предложению")
+    End Sub
+
+    ''' <summary>
+    ''' Колонтитулы листа: слева компания (B71; с polnie - адрес, связь, реквизиты из строк 73-82), справа
+    ''' zagolovok с номером и датой КП (B21, B22), внизу номер страницы и, если B42, имя файла расчета и дата.
+    ''' </summary>
+    Sub kolontituli(ByVal list As Excel.Worksheet, ByVal polnie As Boolean, ByVal zagolovok As String)
+        ' Заполненное поле строки stroka (столбец B) с подписью; пустое дает ""
+        Dim d = Function(podpis As String, stroka As Integer) If(CStr(worksheet_set.Cells(stroka, 2).Value) = "", "", podpis & worksheet_set.Cells(stroka, 2).Value)
+        Dim spisok = Function(chasti As String(), razdelitel As String) String.Join(razdelitel, chasti.Where(Function(x) x <> ""))
+        Dim kompaniya As String = "&B" & d("", 71) & "&B"
+        If polnie Then kompaniya = spisok({kompaniya, d("", 73), spisok({d("тел.: ", 74), d("e-mail: ", 75), d("", 76)}, ", "),
+            spisok({d("ИНН ", 77), d("КПП ", 78), d("", 79), d("р/с ", 80), d("к/с ", 81), d("БИК ", 82)}, ", ")}, Chr(10))
+        apl.PrintCommunication = False
+        With list.PageSetup
+            .PaperSize = Excel.XlPaperSize.xlPaperA4
+            .Zoom = False
+            .FitToPagesWide = 1
+            .FitToPagesTall = False
+            .LeftHeader = "&8" & kompaniya
+            .RightHeader = "&8" & zagolovok & d(" №", 21) & d(" от ", 22)
+            .RightFooter = "&8&P/&N"
+            If worksheet_set.Cells(42, 2).Value Then .LeftFooter = "&8" & WB_raschet.Name & " " & Format(Date.Now, "dd.MM.yyyy")
+            .TopMargin = apl.InchesToPoints(If(polnie, 1.3, 0.8))
+        End With
+        apl.PrintCommunication = True
+    End Sub
 End Class

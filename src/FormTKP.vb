@@ -45,7 +45,6 @@ Partial Public Class FormTKP
     ''' </summary>
     Dim nomer_tek_str As Integer = 0
     Dim nomer_prilojeniya As Integer = 0
-    Dim kolvo_prilojeniy As Integer = 0
 
     Dim nomer_posledney_stroki_PRIMECHANIYA As Integer = 0
 

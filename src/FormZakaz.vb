@@ -390,8 +390,6 @@ a1:
         ' workbook.
         ZS_po_statusu.Checked = Globals.ThisAddIn.Application.ActiveWorkbook.Sheets(1).Cells(101, 2).value
         ZS_izmenit_status_poziciy.Checked = Globals.ThisAddIn.Application.ActiveWorkbook.Sheets(1).Cells(102, 2).value
-        ZS_status_from.Text = Globals.ThisAddIn.Application.ActiveWorkbook.Sheets(1).Cells(101, 3).value
-        ZS_status_to.Text = Globals.ThisAddIn.Application.ActiveWorkbook.Sheets(1).Cells(102, 3).value
 
         Dim ZS_1_sets As New SettingsDalroZo
         ZS_Grup_suppliers.Checked = ZS_1_sets.ZS_Grup_suppliers
@@ -406,6 +404,8 @@ a1:
             ZS_status_from.Items.Add(list_Status.DataBodyRange(i, 1).Value)
             ZS_status_to.Items.Add(list_Status.DataBodyRange(i, 1).Value)
         Next i
+        ZS_status_from.Text = Globals.ThisAddIn.Application.ActiveWorkbook.Sheets(1).Cells(101, 3).value
+        ZS_status_to.Text = Globals.ThisAddIn.Application.ActiveWorkbook.Sheets(1).Cells(102, 3).value
         ' Applies the enabled state for the loaded values, which the handlers do not get while the
         ' form is still loading.
         ZS_dlya_vseh_CheckedChanged(Nothing, Nothing)

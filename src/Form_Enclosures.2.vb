@@ -18,7 +18,6 @@ Partial Public Class Form_Enclosures
     ''' Declared without a type, so it is Integer when Option Infer is on and Object when it is off.
     ''' Used as a row index into basket, it must stay between 0 and 100.
     ''' </summary>
-    Dim k_basket = 0 'счетчик позиций в массиве basket равен кол-ву строк в таблице
     Dim gotov As Boolean = False 'колонка Сгот в БД. True - есть на складе (не от фабрики), false - под заказ от фабрики. Если есть на складах не взымаем плату за неликвид
 
 

@@ -7,7 +7,6 @@ Partial Public Class Form_Enclosures
     ''' Index of the last used basket row. -1 means the basket is empty, and then the add button
     ''' only shows a message.
     ''' </summary>
-    Dim k_basket As Integer
 
     Private Sub Btn_add_to_spec_Click(sender As System.Object, e As System.EventArgs) Handles Btn_add_to_spec.Click
 
@@ -346,6 +345,162 @@ Partial Public Class Form_Enclosures
     Private Sub Suppliers_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Suppliers.SelectedIndexChanged
         ' A supplier change reloads the series data only after the form is ready.
         If gotov Then Call get_series_data()
+    End Sub
+
+    Private Sub Tips_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Tips.SelectedIndexChanged
+        If gotov Then Call get_series_data()
+    End Sub
+
+    'Список серий по выбранным типу и поставщику
+    Private Sub get_series_data()
+        Dim tek_seriya As String = Series.Text
+        Dim cmd As New OleDb.OleDbCommand("select distinct series from enclosures_series where (?='Все' or tip=?) and (?='Все' or supplier=?) order by series", DB_puskoreg.con)
+        cmd.Parameters.AddWithValue("?", Tips.Text)
+        cmd.Parameters.AddWithValue("?", Tips.Text)
+        cmd.Parameters.AddWithValue("?", Suppliers.Text)
+        cmd.Parameters.AddWithValue("?", Suppliers.Text)
+        Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader
+        Series.Items.Clear()
+        While reader.Read
+            Series.Items.Add(reader.Item("series").ToString)
+        End While
+        reader.Close()
+        If Series.Items.Count > 0 Then Series.SelectedIndex = Math.Max(0, Series.Items.IndexOf(tek_seriya))
+    End Sub
+
+    Private Sub BS_series_CurrentChanged(sender As Object, e As EventArgs) Handles BS_series.CurrentChanged
+        'поставщик серии - для поиска цен в прайсе
+        If BS_series.Current IsNot Nothing Then supplier = BS_series.Current.row.Item("supplier").ToString
+    End Sub
+
+    Private Sub BS_sizes_CurrentChanged(sender As Object, e As EventArgs) Handles BS_sizes.CurrentChanged
+        BS_data_CurrentChanged(Nothing, Nothing)
+    End Sub
+
+    'Смена размера: запоминаем размер, проверяем наличие опций, пересобираем корзину
+    Private Sub BS_data_CurrentChanged(sender As Object, e As EventArgs) Handles BS_data.CurrentChanged
+        If gotov And BS_sizes.Current IsNot Nothing Then
+            tek_height = BS_sizes.Current.row.Item("height")
+            tek_width = BS_sizes.Current.row.Item("width")
+            tek_depth = BS_sizes.Current.row.Item("depth")
+            tek_kolvo_dver = BS_sizes.Current.row.Item("door")
+            If BS_data.Current Is Nothing Then
+                k_basket = -1
+                DGV_Basket.Rows.Clear()
+                Exit Sub
+            End If
+            Dim row As DataRow = BS_data.Current.row
+            If tip = "Напольный" Then
+                'цоколь только комплектом: есть общий артикул и нет отдельных переднего и бокового
+                tek_cokol_tolko_komplekt = est_art(row, "cokol_pered_i_bok_100", "cokol_pered_i_bok_200") And Not est_art(row, "cokol_pered_100", "cokol_bok_100", "cokol_pered_200", "cokol_bok_200")
+                check_sostav_shkafa_napolniy()
+                cokol_CheckedChanged(Nothing, Nothing)
+                plata_kab_vvod_CheckedChanged(Nothing, Nothing)
+                Soed_shkaf_CheckedChanged(Nothing, Nothing)
+            Else
+                check_sostav_shkafa_navesnoy()
+                navesnoy_proushini_CheckedChanged(Nothing, Nothing)
+            End If
+            make_basket()
+        End If
+    End Sub
+
+    'После смены серии выбираем тот же размер, если он есть
+    Private Sub Find_tek_sizes()
+        For i = 0 To BS_sizes.Count - 1
+            Dim r As DataRowView = BS_sizes(i)
+            If r("height") = tek_height And r("width") = tek_width And r("depth") = tek_depth And r("door") = tek_kolvo_dver Then
+                BS_sizes.Position = i
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Private Function est_art(ByVal row As DataRow, ByVal ParamArray kolonki() As String) As Boolean
+        Return kolonki.Any(Function(k) row(k).ToString <> "")
+    End Function
+
+    'Опция доступна, если в БД есть артикул; выбранная без артикула помечается "!"
+    Private Sub nalichie_opcii(ByVal opciya As Object, ByVal err As Label, ByVal est As Boolean, Optional ByVal otkl As Boolean = True)
+        If otkl Then opciya.Enabled = est
+        err.Visible = opciya.Checked And Not est
+    End Sub
+
+    Private Sub check_sostav_shkafa_napolniy()
+        If BS_data.Current Is Nothing Then Exit Sub
+        Dim row As DataRow = BS_data.Current.row
+        Dim dver As String = If(napolniy_prozr_dver.Checked, "prozr", "splosh")
+        Dim v_sbore As Boolean = est_art(row, "v_sbore_shkaf_" & dver & "_dver_" & If(napolniy_shkaf_mont_plata.Checked, "s_platoy", "bez_plati"))
+        Dim v_komplekte As Boolean = est_art(row, "chastyami_" & dver & "_dver") And (Not napolniy_shkaf_mont_plata.Checked Or est_art(row, "chastyami_mont_plata"))
+        If napolniy_shkaf.Checked Then
+            nalichie_opcii(shkaf_v_sbore, shkaf_v_sbore_err, v_sbore)
+            nalichie_opcii(shkaf_v_komplekte, shkaf_v_komplekte_err, v_komplekte)
+            nalichie_opcii(napolniy_shkaf, napolniy_shkaf_err, If(shkaf_v_sbore.Checked, v_sbore, v_komplekte), False)
+        Else
+            shkaf_v_sbore_err.Visible = False
+            shkaf_v_komplekte_err.Visible = False
+            napolniy_shkaf_err.Visible = False
+        End If
+        nalichie_opcii(napolniy_mont_plata, napolniy_mont_plata_err, est_art(row, "montaj_plata"))
+        nalichie_opcii(napolniy_bok_paneli, napolniy_bok_paneli_err, est_art(row, "bok_paneli"))
+        nalichie_opcii(napolniy_razdel_panel, napolniy_razdel_panel_err, est_art(row, "razdelit_panel"))
+        nalichie_opcii(napolniy_naves, napolniy_naves_err, est_art(row, "naves"))
+        nalichie_opcii(napolniy_zamok, napolniy_zamok_err, est_art(row, "zamok1"))
+        nalichie_opcii(napolniy_cokol, napolniy_cokol_err, est_art(row, "cokol_pered_100", "cokol_bok_100", "cokol_pered_i_bok_100", "cokol_pered_200", "cokol_bok_200", "cokol_pered_i_bok_200"))
+        nalichie_opcii(napolniy_plata_kab_vvod, napolniy_plata_kab_vvod_err, est_art(row, "plata_kab_vvod_1", "plata_kab_vvod_2", "plata_kab_vvod_3"))
+        nalichie_opcii(napolniy_panel_kab_vvod, napolniy_panel_kab_vvod_err, est_art(row, "panel_kab_vvod"))
+        nalichie_opcii(napolniy_panel_kab_vvod_germo1, napolniy_panel_kab_vvod_germo1_err, est_art(row, "panel_kab_vvod_germo1"))
+        nalichie_opcii(napolniy_panel_kab_vvod_germo2, napolniy_panel_kab_vvod_germo2_err, est_art(row, "panel_kab_vvod_germo2"))
+        nalichie_opcii(napolniy_panel_kab_vvod_germo3, napolniy_panel_kab_vvod_germo3_err, est_art(row, "panel_kab_vvod_germo3"))
+        nalichie_opcii(napolniy_rim_bolti, napolniy_rim_bolti_err, est_art(row, "rim_bolt"))
+        nalichie_opcii(napolniy_ogranich_dver, napolniy_ogranich_dver_err, est_art(row, "ogranich_dver_" & dver))
+        nalichie_opcii(napolniy_karman_dok, napolniy_karman_dok_err, est_art(row, "karman"))
+        nalichie_opcii(napolniy_dver_vikl, napolniy_dver_vikl_err, est_art(row, "dver_vikl"))
+        nalichie_opcii(napolniy_poper_reik_1, napolniy_poper_reik_1_err, est_art(row, "poper_reik_1"))
+        nalichie_opcii(napolniy_poper_reik_2, napolniy_poper_reik_2_err, est_art(row, "poper_reik_2"))
+        nalichie_opcii(napolniy_poper_reik_3, napolniy_poper_reik_3_err, est_art(row, "poper_reik_3"))
+        nalichie_opcii(napolniy_poper_reik_dveri, napolniy_poper_reik_dveri_err, est_art(row, "poper_reik_dver"))
+    End Sub
+
+    Private Sub check_sostav_shkafa_navesnoy()
+        If BS_data.Current Is Nothing Then Exit Sub
+        Dim row As DataRow = BS_data.Current.row
+        Dim shkaf As String = "shkaf_" & If(navesnoy_prozr_dver.Checked, "prozr", "splosh") & "_dver_" & If(navesnoy_shkaf_mont_plata.Checked, "s_platoy", "bez_plati")
+        nalichie_opcii(navesnoy_shkaf, navesnoy_shkaf_err, est_art(row, shkaf), False)
+        nalichie_opcii(navesnoy_mont_plata, navesnoy_mont_plata_err, est_art(row, "montaj_plata"))
+        nalichie_opcii(navesnoy_naves, navesnoy_naves_err, est_art(row, "naves"))
+        nalichie_opcii(navesnoy_zamok, navesnoy_zamok_err, est_art(row, "zamok1"))
+        nalichie_opcii(navesnoy_montaj_na_kolonne, navesnoy_montaj_na_kolonne_err, est_art(row, "montaj_na_kolonne"))
+        nalichie_opcii(navesnoy_rim_bolti, navesnoy_rim_bolti_err, est_art(row, "rim_bolt"))
+        nalichie_opcii(navesnoy_ogranich_dver, navesnoy_ogranich_dver_err, est_art(row, "ogranich_dver"))
+        nalichie_opcii(navesnoy_karman_dok, navesnoy_karman_dok_err, est_art(row, "karman"))
+        nalichie_opcii(navesnoy_dver_vikl, navesnoy_dver_vikl_err, est_art(row, "dver_vikl"))
+        nalichie_opcii(navesnoy_poper_reika_dveri, navesnoy_poper_reika_dveri_err, est_art(row, "poper_reik_dver"))
+    End Sub
+
+    Private Sub opcii_CheckedChanged(sender As Object, e As EventArgs) Handles napolniy_naves.CheckedChanged, napolniy_zamok.CheckedChanged, navesnoy_zamok.CheckedChanged,
+            napolniy_panel_kab_vvod.CheckedChanged, napolniy_panel_kab_vvod_germo1.CheckedChanged, napolniy_panel_kab_vvod_germo2.CheckedChanged, napolniy_panel_kab_vvod_germo3.CheckedChanged,
+            napolniy_panel_kab_vvod_kol.ValueChanged, napolniy_panel_kab_vvod_germo1_kol.ValueChanged, napolniy_panel_kab_vvod_germo2_kol.ValueChanged, napolniy_panel_kab_vvod_germo3_kol.ValueChanged
+        make_basket()
+    End Sub
+
+    Private Sub shkaf_v_sbore_CheckedChanged(sender As Object, e As EventArgs) Handles shkaf_v_sbore.CheckedChanged, shkaf_v_komplekte.CheckedChanged
+        If gotov Then
+            check_sostav_shkafa_napolniy()
+            make_basket()
+        End If
+    End Sub
+
+    Private Sub Btn_copy_to_buf_Click(sender As Object, e As EventArgs) Handles Btn_copy_to_buf.Click
+        If k_basket >= 0 Then
+            Dim tekst As String = ""
+            For i = 0 To k_basket
+                tekst &= basket(i, 1) & vbTab & DGV_Basket.Rows(i).Cells("kolvo").Value & vbTab & basket(i, 3) & vbCrLf
+            Next
+            Clipboard.SetText(tekst)
+        Else
+            MsgBox("Выберите элементы.")
+        End If
     End Sub
 
 

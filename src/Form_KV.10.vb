@@ -158,10 +158,10 @@ Partial Public Class Form_KV
         D2.Text = du2
     End Sub
 
-    Private Sub sreda_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub sreda_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles sreda.SelectedIndexChanged
     End Sub
 
-    Private Sub sreda_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub sreda_TextChanged(sender As System.Object, e As System.EventArgs) Handles sreda.TextChanged
         If gotov = True Then
 
             ' gotov stays False while the property fields are filled. An exception before it is

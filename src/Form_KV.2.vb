@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Partial Public Class Form_KV
     Inherits System.Windows.Forms.Form
 
-    Private Sub sreda_sost_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sreda_sost_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sreda_sost.SelectedIndexChanged
 
     End Sub
     Public Sub New()
@@ -81,8 +81,8 @@ Partial Public Class Form_KV
                 D1.Items.Add(myReader("du"))
                 D2.Items.Add(myReader("du"))
                 d_usl.Items.Add(myReader("du"))
-                ' Filling starts at index 1, so index 0 is never filled. The array must already
-                ' have room for every row before the trim below.
+                ' Filling starts at index 1, so index 0 is never filled.
+                ReDim Preserve arr_du_standart(0 To i)
                 arr_du_standart(i) = myReader("du")
             Loop
             myReader.Close()
@@ -98,6 +98,7 @@ Partial Public Class Form_KV
             i = 0
             Do While myReader.Read
                 i += 1
+                ReDim Preserve arr_kvu_standart(0 To i)
                 arr_kvu_standart(i) = Math.Round(myReader("kvu"), 4)
             Loop
 
@@ -293,7 +294,7 @@ Partial Public Class Form_KV
 
     End Sub
 
-    Private Sub P1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P1.TextChanged
         Сбросить_поля_результатов()
         If IsNumeric(P1.Text) = True Then
 
@@ -334,19 +335,19 @@ Partial Public Class Form_KV
         End If
     End Sub
 
-    Private Sub Pnp_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Pnp_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pnp.TextChanged
         Сбросить_поля_результатов()
         If IsNumeric(Pnp.Text) = True Then СИ_Давление_насыщенных_паров.Text = преобразовать_давление_в_Па(Pnp.Text, Pnp_ediz.Text)
     End Sub
 
-    Private Sub Pkr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Pkr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pkr.TextChanged
         Сбросить_поля_результатов()
         If gotov Then
             If IsNumeric(Pkr.Text) = True Then СИ_Критическое_давление.Text = преобразовать_давление_в_Па(Pkr.Text, Pkr_ediz.Text)
         End If
     End Sub
 
-    Private Sub t_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub t_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles t.TextChanged
         Сбросить_поля_результатов()
         rez_prim.Text = ""
         If IsNumeric(t.Text) = True Then

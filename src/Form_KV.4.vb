@@ -31,7 +31,7 @@ Partial Public Class Form_KV
         D2.Enabled = False
         d_usl.Enabled = False
     End Sub
-    Private Sub P1_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P1_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P1_ediz.TextChanged
 
 
         If P1_tip_davlen.Text = "Давление на входе абсолютное" Then
@@ -48,29 +48,29 @@ Partial Public Class Form_KV
     End Sub
 
 
-    Private Sub t_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub t_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles t_ediz.SelectedIndexChanged
 
     End Sub
 
 
-    Private Sub Плотность_рабочая1_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Плотность_рабочая1_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Плотность_рабочая1_ediz.SelectedIndexChanged
 
     End Sub
 
-    Private Sub kin_v_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub kin_v_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kin_v_ediz.SelectedIndexChanged
 
     End Sub
 
-    Private Sub m_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub m_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles m_ediz.SelectedIndexChanged
 
     End Sub
-    Private Sub Плотность_рабочая1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Плотность_рабочая1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Плотность_рабочая1.TextChanged
     End Sub
 
     ''' <summary>
     ''' Non-numeric input leaves the stored SI viscosity as it was.
     ''' </summary>
-    Private Sub kin_v_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub kin_v_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kin_v.TextChanged
         Сбросить_поля_результатов()
         If gotov = True Then
             If IsNumeric(kin_v.Text) = True Then
@@ -79,7 +79,7 @@ Partial Public Class Form_KV
         End If
     End Sub
 
-    Private Sub m_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub m_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles m.TextChanged
         Сбросить_поля_результатов()
         If gotov = True Then
 
@@ -92,19 +92,19 @@ Partial Public Class Form_KV
         End If
     End Sub
 
-    Private Sub P1_tip_davlen_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P1_tip_davlen_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P1_tip_davlen.SelectedIndexChanged
 
     End Sub
 
-    Private Sub P2_tip_davlen_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P2_tip_davlen_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P2_tip_davlen.SelectedIndexChanged
 
     End Sub
 
-    Private Sub Q_tip_rashoda_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Q_tip_rashoda_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Q_tip_rashoda.SelectedIndexChanged
 
     End Sub
 
-    Private Sub P2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P2.TextChanged
         Сбросить_поля_результатов()
         ' This conversion runs even while gotov is False, unlike the temperature update below.
         If IsNumeric(P2.Text) = True Then
@@ -137,7 +137,7 @@ Partial Public Class Form_KV
         End If
     End Sub
 
-    Private Sub Q_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Q_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Q.TextChanged
         Сбросить_поля_результатов()
         If (IsNumeric(Q.Text) = True) Then
             Call si()
@@ -156,36 +156,36 @@ Partial Public Class Form_KV
         End If
     End Sub
 
-    Private Sub P1_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P1_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P1_ediz.SelectedIndexChanged
 
     End Sub
 
 
-    Private Sub P2_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P2_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P2_ediz.SelectedIndexChanged
 
     End Sub
 
-    Private Sub Q_edizm_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Q_edizm_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Q_edizm.SelectedIndexChanged
 
     End Sub
 
-    Private Sub a_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub a_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles a.TextChanged
         Сбросить_поля_результатов()
     End Sub
 
-    Private Sub Степень_сухости_пара_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Степень_сухости_пара_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Степень_сухости_пара.TextChanged
 
     End Sub
 
-    Private Sub K_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub K_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles K.TextChanged
         Сбросить_поля_результатов()
     End Sub
 
-    Private Sub Pnp_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Pnp_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pnp_ediz.SelectedIndexChanged
 
     End Sub
 
-    Private Sub Pkr_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Pkr_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pkr_ediz.SelectedIndexChanged
         If gotov = True Then
             Pkr.Text = преобразовать_давление_из_Па(СИ_Критическое_давление.Text, Pkr_ediz.Text)
         End If
@@ -220,7 +220,7 @@ Partial Public Class Form_KV
     ''' Converting from the stored SI value, not from the displayed one, keeps repeated unit
     ''' switches from compounding rounding.
     ''' </summary>
-    Private Sub m_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub m_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles m_ediz.TextChanged
         If gotov = True Then
             m.Text = преобразовать_динамическую_вязкость_из_Па_с(СИ_Динамическая_вязкость.Text, m_ediz.Text)
         End If
@@ -252,7 +252,7 @@ Partial Public Class Form_KV
 
         End Select
     End Function
-    Private Sub kin_v_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub kin_v_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kin_v_ediz.TextChanged
         If gotov = True Then
             kin_v.Text = преобразовать_кинематическую_вязкость_из_Стокс(СИ_Кинематическая_вязкость.Text, kin_v_ediz.Text)
 
@@ -296,13 +296,13 @@ Partial Public Class Form_KV
 
         End Select
     End Function
-    Private Sub Плотность_рабочая1_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Плотность_рабочая1_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Плотность_рабочая1_ediz.TextChanged
         ' The handler ignores sender and e, so it is reused to redisplay density in the newly
         ' chosen unit.
         Call p_rab_TextChanged(Nothing, Nothing)
 
     End Sub
-    Private Sub t_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub t_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles t_ediz.TextChanged
         If gotov = True Then
             If t_ediz.Text = "K" Then
                 t.Text = tk.Text
@@ -312,14 +312,14 @@ Partial Public Class Form_KV
             End If
         End If
     End Sub
-    Private Sub Pnp_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Pnp_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pnp_ediz.TextChanged
 
         If gotov = True Then
             Pnp.Text = преобразовать_давление_из_Па(СИ_Давление_насыщенных_паров.Text, Pnp_ediz.Text)
         End If
     End Sub
 
-    Private Sub Pkr_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Pkr_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pkr_ediz.TextChanged
         If gotov = True Then
             Pkr.Text = преобразовать_давление_из_Па(СИ_Критическое_давление.Text, Pkr_ediz.Text)
         End If
@@ -329,8 +329,8 @@ Partial Public Class Form_KV
     ''' p_rab is in g/cm3, and the SI field is in kg/m3 (×1000). Rounding to 10 decimals trims
     ''' floating-point noise from the multiplication.
     ''' </summary>
-    Private Sub p_rab_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If IsNumeric(p.Text) Then
+    Private Sub p_rab_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p_rab.TextChanged
+        If IsNumeric(p_rab.Text) Then
             If Плотность_рабочая1_ediz.Text = "г/см3" Then
                 Плотность_рабочая1.Text = Math.Round(CDbl(p_rab.Text), 10)
             Else

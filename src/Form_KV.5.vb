@@ -156,7 +156,7 @@ Partial Public Class Form_KV
         ' At exactly 647.14 K, tau is 0 and the result is 22.064.
         Return 22.064 * Math.Exp((-7.85823 * tau + 1.83991 * tau ^ (3 / 2) - 11.7811 * tau ^ 3 + 22.6405 * tau ^ (7 / 2) - 15.9393 * tau ^ 4 + 1.77516 * tau ^ (15 / 2)) / temper_para_dol)
     End Function
-    Private Sub P1_si_Kpa_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub P1_si_Kpa_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles P1_si_Kpa.TextChanged
         If gotov Then
             If IsNumeric(P1_si_Kpa.Text) And IsNumeric(P2_si_Kpa.Text) Then
                 ' The - operator converts both strings to Double, unlike +, so "250" - "180"
@@ -176,11 +176,11 @@ Partial Public Class Form_KV
 
     End Sub
 
-    Private Sub skorost_V1_ediz_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub skorost_V1_ediz_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles skorost_V1_ediz.SelectedIndexChanged
 
     End Sub
 
-    Private Sub D2_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub D2_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles D2.SelectedIndexChanged
 
     End Sub
 End Class

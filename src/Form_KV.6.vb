@@ -1,7 +1,7 @@
 Partial Public Class Form_KV
     Inherits System.Windows.Forms.Form
 
-    Private Sub skorost_V2_ediz_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub skorost_V2_ediz_SelectedIndexChanged(sender As Object, e As EventArgs) Handles skorost_V2_ediz.SelectedIndexChanged
 
     End Sub
 

@@ -141,7 +141,7 @@ Partial Public Class Form_KV
             End If
         End If
     End Sub
-    Private Sub D2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub D2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles D2.TextChanged
         If gotov = True Then
             СИ_Скорость_потока_после_регулятора.Text = расчетать_скорость_м_с(D2.Text, p_rab2.Text)
             If sreda_sost.Text = "Жидкость" Then
@@ -189,14 +189,14 @@ Partial Public Class Form_KV
 
     Private Sub rez_Kv_prin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rez_Kv_prin.TextChanged
     End Sub
-    Private Sub P1_si_pa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P1_si_pa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P1_si_pa.TextChanged
         P1_si_Kpa.Text = Math.Round(P1_si_pa.Text * 1000, 5)
     End Sub
-    Private Sub P2_si_pa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P2_si_pa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P2_si_pa.TextChanged
         P2_si_Kpa.Text = Math.Round(P2_si_pa.Text * 1000, 5)
     End Sub
 
-    Private Sub Q_tip_rashoda_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Q_tip_rashoda_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Q_tip_rashoda.TextChanged
         Q_edizm.Items.Clear()
         If Q_tip_rashoda.Text = "Массовый расход" Then
             Q_edizm.Items.Add("кг/ч")
@@ -217,7 +217,7 @@ Partial Public Class Form_KV
 
         End If
     End Sub
-    Private Sub Q_edizm_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Q_edizm_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Q_edizm.TextChanged
         ' si() runs first so the SI fields are current. Every unit below is derived from the SI
         ' mass flow in kg/h.
         si()
@@ -240,14 +240,14 @@ Partial Public Class Form_KV
 
         End Select
     End Sub
-    Private Sub P1_tip_davlen_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P1_tip_davlen_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P1_tip_davlen.TextChanged
         Call P1_ediz_TextChanged(Nothing, Nothing)
     End Sub
 
-    Private Sub P2_tip_davlen_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P2_tip_davlen_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P2_tip_davlen.TextChanged
         Call P2_ediz_TextChanged(Nothing, Nothing)
     End Sub
-    Private Sub P2_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub P2_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles P2_ediz.TextChanged
 
         If P2_tip_davlen.Text = "Давление на выходе абсолютное" Then
             P2.Text = преобразовать_давление_из_Па(СИ_Давление_на_выходе.Text, P2_ediz.Text)
@@ -260,7 +260,7 @@ Partial Public Class Form_KV
         End If
 
     End Sub
-    Private Sub sreda_sost_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sreda_sost_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sreda_sost.TextChanged
 
         Dim con_bd As New Class_access_bd
         Dim conn As OleDbConnection = con_bd.connect_to_bd("vibor_klapana", True, "", "")
@@ -326,10 +326,10 @@ Partial Public Class Form_KV
         End If
     End Sub
 
-    Private Sub vid_reg_organa_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub vid_reg_organa_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vid_reg_organa.SelectedIndexChanged
 
     End Sub
-    Private Sub vid_reg_organa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub vid_reg_organa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vid_reg_organa.TextChanged
         Сбросить_поля_результатов()
         Dim con_bd As New Class_access_bd
         Dim conn As OleDbConnection = con_bd.connect_to_bd("vibor_klapana", True, "", "")
@@ -358,13 +358,13 @@ Partial Public Class Form_KV
     Private Sub Form_KV_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
-    Private Sub p_rab2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub p_rab2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p_rab2.TextChanged
         ' The IsNumeric check skips half-typed input. p_rab2*1000 gives the SI working density.
         If IsNumeric(p_rab2.Text) Then
             СИ_Плотность_рабочая2.Text = p_rab2.Text * 1000
         End If
     End Sub
-    Private Sub p_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub p_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.TextChanged
         If IsNumeric(p.Text) Then
             ' kg/m3 passes through unchanged; the other unit is scaled by 1000 into SI.
             If p_ediz.Text = "кг/м3" Then
@@ -374,9 +374,9 @@ Partial Public Class Form_KV
             End If
         End If
     End Sub
-    Private Sub p_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub p_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p_ediz.SelectedIndexChanged
     End Sub
-    Private Sub p_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub p_ediz_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p_ediz.TextChanged
         If gotov = True Then
             ' This is the inverse of p_TextChanged: SI density is shown in the chosen unit.
             If p_ediz.Text = "кг/м3" Then
@@ -386,31 +386,31 @@ Partial Public Class Form_KV
             End If
         End If
     End Sub
-    Private Sub skorost_na_vih_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub skorost_na_vih_ediz_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles skorost_na_vih_ediz.SelectedIndexChanged
     End Sub
-    Private Sub СИ_Скорость_потока_до_регулятора_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub СИ_Скорость_потока_до_регулятора_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles СИ_Скорость_потока_до_регулятора.TextChanged
         ' The velocity is converted to the display unit before the too-high-velocity check runs.
         If IsNumeric(СИ_Скорость_потока_до_регулятора.Text) Then
             Call skorost_V1_ediz_TextChanged(Nothing, Nothing)
             Call проверка_что_скорость_большая_до_регулятора()
         End If
     End Sub
-    Private Sub СИ_Скорость_потока_на_вых_регулятора_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub СИ_Скорость_потока_на_вых_регулятора_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles СИ_Скорость_потока_на_вых_регулятора.TextChanged
         If IsNumeric(СИ_Скорость_потока_на_вых_регулятора.Text) Then
             Call skorost_na_vih_ediz_TextChanged(Nothing, Nothing)
         End If
     End Sub
-    Private Sub СИ_Скорость_потока_после_регулятора_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub СИ_Скорость_потока_после_регулятора_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles СИ_Скорость_потока_после_регулятора.TextChanged
         If IsNumeric(СИ_Скорость_потока_после_регулятора.Text) Then
             Call skorost_V2_ediz_TextChanged(Nothing, Nothing)
             Call проверка_что_скорость_большая_после_регулятора()
         End If
     End Sub
-    Private Sub tk_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tk_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tk.TextChanged
         ' Kelvin to Celsius, e.g. 293.15 → 20.
         T1_C.Text = tk.Text - 273.15
     End Sub
-    Private Sub СИ_Температура_после_регулятора_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub СИ_Температура_после_регулятора_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles СИ_Температура_после_регулятора.TextChanged
         T2_C.Text = СИ_Температура_после_регулятора.Text - 273.15
     End Sub
 

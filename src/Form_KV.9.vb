@@ -3,7 +3,7 @@ Imports System.Math
 Partial Public Class Form_KV
     Inherits System.Windows.Forms.Form
 
-    Private Sub skorost_V1_ediz_TextChanged(sender As Object, e As EventArgs)
+    Private Sub skorost_V1_ediz_TextChanged(sender As Object, e As EventArgs) Handles skorost_V1_ediz.TextChanged
         Select Case skorost_V1_ediz.Text
             Case "м/с"
                 skorost_V1.Text = Round(CDbl(СИ_Скорость_потока_до_регулятора.Text), 5)
@@ -19,7 +19,7 @@ Partial Public Class Form_KV
 
     End Sub
 
-    Private Sub skorost_V2_ediz_TextChanged(sender As Object, e As EventArgs)
+    Private Sub skorost_V2_ediz_TextChanged(sender As Object, e As EventArgs) Handles skorost_V2_ediz.TextChanged
         Select Case skorost_V2_ediz.Text
             Case "м/с"
                 skorost_V2.Text = Round(СИ_Скорость_потока_после_регулятора.Text * 1, 5)
@@ -114,7 +114,7 @@ Partial Public Class Form_KV
         End If
     End Sub 'Сообщения при большой скорости
 
-    Private Sub skorost_na_vih_ediz_TextChanged(sender As Object, e As EventArgs)
+    Private Sub skorost_na_vih_ediz_TextChanged(sender As Object, e As EventArgs) Handles skorost_na_vih_ediz.TextChanged
         Select Case skorost_na_vih_ediz.Text
             Case "м/с"
                 ' Unlike V1 and V2, this value is shown without rounding.
@@ -126,7 +126,7 @@ Partial Public Class Form_KV
         End Select
     End Sub
 
-    Private Sub CommandButton3_Click(sender As Object, e As EventArgs)
+    Private Sub CommandButton3_Click(sender As Object, e As EventArgs) Handles CommandButton3.Click
 
         ListBox1.Items.Clear()
         rez_prim.Text = ""

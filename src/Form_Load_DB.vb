@@ -849,6 +849,8 @@ Public Class Form_Load_DB
             End If
 
 
+            d_sup.Items.Clear()
+            t_sup.Items.Clear()
             For Each row In tab_r.Rows
                 d_sup.Items.Add(row.Item(0).ToString)
                 t_sup.Items.Add(row.Item(0).ToString)
@@ -862,6 +864,8 @@ Public Class Form_Load_DB
             End If
 
 
+            d_valuta.Items.Clear()
+            t_val.Items.Clear()
             For Each row In tab_r.Rows
                 d_valuta.Items.Add(row.Item(0).ToString)
                 t_val.Items.Add(row.Item(0).ToString)
@@ -875,6 +879,8 @@ Public Class Form_Load_DB
             End If
 
 
+            d_tip_res.Items.Clear()
+            t_tip_res.Items.Clear()
             For Each row In tab_r.Rows
                 d_tip_res.Items.Add(row.Item(0).ToString)
                 t_tip_res.Items.Add(row.Item(0).ToString)

@@ -402,8 +402,8 @@ Partial Public Class Form_Pusko_Reg
                     puti = "8-1111.jpg"
                 End If
         End Select
-        ' An empty name clears the picture instead of loading the bare folder path.
-        If puti = "" Then
+        ' An empty name or a missing file clears the picture instead of loading it.
+        If puti = "" OrElse Not IO.File.Exists(setDalroZo.full_path_folder & "PuskReg\picture\" & puti) Then
             image1.Image = Nothing
         Else
             ' full_path_folder is joined with no separator, so it must end in a backslash.
@@ -442,7 +442,7 @@ Partial Public Class Form_Pusko_Reg
     ''' </summary>
     Private Sub UPP_setevoy_kont_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UPP_setevoy_kont.CheckedChanged
         If gotov = True Then
-            If tippuska <> "1хПЧ + NхУПП" Then
+            If sposobpuska.Text <> "1хПЧ + NхУПП" Then
                 ' gotov is dropped before revers and FC_setevoy_kont are set, so their handlers
                 ' skip their own linking and recalculation. make_on_change then runs once below.
                 gotov = False
@@ -472,7 +472,7 @@ Partial Public Class Form_Pusko_Reg
     ''' </summary>
     Private Sub FC_setevoy_kont_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FC_setevoy_kont.CheckedChanged
         If gotov = True Then
-            If tippuska <> "1хПЧ + NхУПП" Then
+            If sposobpuska.Text <> "1хПЧ + NхУПП" Then
                 gotov = False
                 ' dop_kont_kontaktora is kept only while FC_setevoy_kont or kontaktor_dvig is
                 ' checked. This uses the new state of FC_setevoy_kont.
@@ -617,7 +617,7 @@ Partial Public Class Form_Pusko_Reg
     Private Sub tip_upp_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tip_upp.SelectedIndexChanged
         If gotov = True Then
             gotov = False
-            If tippuska = "Плавный пуск" Then
+            If sposobpuska.Text = "Плавный пуск" Then
                 If tip_upp.Text = "Altistar 01" Then baypas.Checked = False
                 If tip_upp.Text = "Altistar 22" Then baypas.Checked = True
             End If
@@ -630,7 +630,7 @@ Partial Public Class Form_Pusko_Reg
             End If
             ' Placed after the model check so it overrides it: in this method baypas stays
             ' disabled even with Altistar 48.
-            If tippuska = "1хУПП + NхСЕТЬ" Then baypas.Enabled = False
+            If sposobpuska.Text = "1хУПП + NхСЕТЬ" Then baypas.Enabled = False
             gotov = True
             make_on_change()
         End If

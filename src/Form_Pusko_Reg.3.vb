@@ -79,7 +79,7 @@ Partial Public Class Form_Pusko_Reg
             reader.Close()
 
             If tip_upp.Items.Count > 0 Then
-                tip_upp.SelectedIndex = 1
+                tip_upp.SelectedIndex = Math.Min(1, tip_upp.Items.Count - 1)
             End If
 
             cmd.CommandText = "select distinct rashod from fans order by rashod"

@@ -23,6 +23,12 @@ Partial Public Class Form_estimates
     ''' </summary>
     Dim arr_table3(100, 9) 'table3
 
+    ' Коды документов: программного обеспечения и частей проекта (оборудование, контроллеры, рабочая документация)
+    Dim Arr_PO() As String
+    Dim Arr_proekt_kod_oborud() As String
+    Dim Arr_proekt_kod_contr() As String
+    Dim Arr_proekt_kod_raboch() As String
+
     ''' <summary>
     ''' Colour that marks cells the user may edit.
     ''' </summary>

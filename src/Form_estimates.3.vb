@@ -15,13 +15,13 @@ Partial Public Class Form_estimates
     ''' </summary>
     Public Function LOAD_tables_and_settings() As Boolean
 
-        ' Cells B22, B23, B27 and B32 must not be empty here, because ToString is called on their
-        ' values. When A1 does not equal UID_KTS, the text boxes keep their previous text.
+        ' Empty cells B22, B23, B27 and B32 (a fast project has no name or customer) give "". When
+        ' A1 does not equal UID_KTS, the text boxes keep their previous text.
         If Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(1, 1).value = UID_KTS Then
-            Me.TB_Projekt.Text    = Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(23, 2).value.ToString()
-            Me.TB_Zakazchik.Text  = Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(27, 2).value.ToString()
-            Me.TB_meneger.Text    = Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(32, 2).value.ToString()
-            Me.TB_data.Text       = Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(22, 2).value.ToString()
+            Me.TB_Projekt.Text    = CStr(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(23, 2).value)
+            Me.TB_Zakazchik.Text  = CStr(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(27, 2).value)
+            Me.TB_meneger.Text    = CStr(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(32, 2).value)
+            Me.TB_data.Text       = CStr(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(22, 2).value)
         End If
         
         
@@ -155,6 +155,13 @@ Partial Public Class Form_estimates
                 arr_table3(j, 7) = Me.DG_3SP.Rows(j).Cells("ves").Value
                 arr_table3(j, 8) = Me.DG_3SP.Rows(j).Cells("description").Value
             Next
+            ' Комплекты, в которые входит документ (Kompl_dok_*), в том же порядке строк.
+            Dim dt_komplekt As DataTable = sql_class.read_on_zapros("select komplekt from estimates_3SP order by number")
+            If Not IsNothing(dt_komplekt) Then
+                For j = 0 To dt_komplekt.Rows.Count - 1
+                    arr_table3(j, 9) = dt_komplekt.Rows(j).Item(0).ToString
+                Next
+            End If
 
 
             ' This is the index of the last row, not a count. An empty result gives -1, so the
@@ -598,8 +605,7 @@ Partial Public Class Form_estimates
 
         ' Редактируем ячейки
         Me.DG_Fact4.Columns("oboznach").ReadOnly = True
-        ' Column lookup by name ignores case, so "Factory" finds the column added as "factory".
-        Me.DG_Fact4.Columns("Factory").ReadOnly = True
+        Me.DG_Fact4.Columns("factory").ReadOnly = True
 
         Dim widthtable As Integer = 100
 
@@ -613,7 +619,7 @@ Partial Public Class Form_estimates
 
         ' Задаем видимость обозначения факторов
         Me.DG_Fact4.Columns("oboznach").Visible = False
-        Me.DG_Fact4.Columns("Factory").Width = 350
+        Me.DG_Fact4.Columns("factory").Width = 350
         Me.DG_Fact4.Columns("znacheniya").Width = 700
 
         ' задаем высоту строк

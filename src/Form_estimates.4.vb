@@ -37,6 +37,7 @@ Partial Public Class Form_estimates
         ' k is the index of the last filled row. Every block increments it before writing, so
         ' after the build rows 0..k are valid and the display loop runs to k inclusive.
         Dim k As Integer = -1
+        определить_выбранные_части()
 
         ' A Nothing result means no connection. The Else branch then leaves the method before any
         ' grid, box or total is touched.
@@ -369,10 +370,10 @@ Partial Public Class Form_estimates
             s_6proekt(k, 0) = DG_PK5_1.Rows(n_4).Cells("oboznachenie").Value.ToString
             s_6proekt(k, 1) = DG_PK5_1.Rows(n_4).Cells("koef").Value.ToString
             ' К3 counts only for ТЗ. It applies only when the row is ticked and the first two
-            ' characters of DG_Fact4 row 3's value equal one of the listed numerals. Otherwise
+            ' characters of DG_Fact4 row 3's value are "IV", "V ", "VI" (also VII). Otherwise
             ' both the value and ТЗ are 0. The Else takes both statements that follow it on this
             ' line.
-            If DG_PK5_1.Rows(n_4).Cells("vibor").Value And (Mid(DG_Fact4.Rows(3).Cells("znacheniya").Value, 1, 2) = "IV" Or Mid(DG_Fact4.Rows(3).Cells("znacheniya").Value, 1, 2) = "V" Or Mid(DG_Fact4.Rows(3).Cells("znacheniya").Value, 1, 2) = "VI" Or Mid(DG_Fact4.Rows(3).Cells("znacheniya").Value, 1, 2) = "VII") Then s_6proekt(k, 2) = DG_PK5_1.Rows(n_4).Cells("znach").Value.ToString : s_6proekt(k, 4) = s_6proekt(k, 2) Else s_6proekt(k, 2) = 0 : s_6proekt(k, 4) = 0
+            If DG_PK5_1.Rows(n_4).Cells("vibor").Value And (Mid(DG_Fact4.Rows(3).Cells("znacheniya").Value, 1, 2) = "IV" Or Mid(DG_Fact4.Rows(3).Cells("znacheniya").Value, 1, 2) = "V " Or Mid(DG_Fact4.Rows(3).Cells("znacheniya").Value, 1, 2) = "VI" Or Mid(DG_Fact4.Rows(3).Cells("znacheniya").Value, 1, 2) = "VII") Then s_6proekt(k, 2) = DG_PK5_1.Rows(n_4).Cells("znach").Value.ToString : s_6proekt(k, 4) = s_6proekt(k, 2) Else s_6proekt(k, 2) = 0 : s_6proekt(k, 4) = 0
             s_6proekt(k, 5) = 0 : s_6proekt(k, 6) = 0 : s_6proekt(k, 7) = 0 : s_6proekt(k, 8) = 0 : s_6proekt(k, 9) = 0 : s_6proekt(k, 10) = 0
             ' With every other part at 0, the К3 total equals its ТЗ value.
             s_6proekt(k, 3) = CDbl(s_6proekt(k, 4)) + CDbl(s_6proekt(k, 5)) + CDbl(s_6proekt(k, 6)) + CDbl(s_6proekt(k, 7)) + CDbl(s_6proekt(k, 8)) + CDbl(s_6proekt(k, 9)) + CDbl(s_6proekt(k, 10))

@@ -433,7 +433,7 @@ Partial Public Class Form_estimates
 
         excel_sheets.Range("A" & stroka_excel & ":J" & stroka_excel).MergeCells = True
         excel_sheets.Cells(stroka_excel, 1).value = "Сметным расчетом учтены:"
-        excel_sheets.Range("A" & stroka_excel & ":J" & stroka_excel).Font.Color = BRIROBEX_GREEN
+        excel_sheets.Range("A" & stroka_excel & ":J" & stroka_excel).Font.Color = ColorTranslator.ToOle(BRIROBEX_GREEN)
 
         stroka_excel = stroka_excel + 1
         excel_sheets.Range("A" & stroka_excel & ":J" & stroka_excel).MergeCells = True
@@ -445,7 +445,7 @@ Partial Public Class Form_estimates
         stroka_excel = stroka_excel + 2
         excel_sheets.Range("A" & stroka_excel & ":J" & stroka_excel).MergeCells = True
         excel_sheets.Cells(stroka_excel, 1).value = "Сметным расчетом не учтены:"
-        excel_sheets.Range("A" & stroka_excel & ":J" & stroka_excel).Font.Color = Drawing.Color.Red
+        excel_sheets.Range("A" & stroka_excel & ":J" & stroka_excel).Font.Color = ColorTranslator.ToOle(Drawing.Color.Red)
 
         stroka_excel = stroka_excel + 1
         excel_sheets.Range("A" & stroka_excel & ":J" & stroka_excel).MergeCells = True

@@ -327,7 +327,7 @@ Partial Public Class Form_estimates
     End Sub
 
 
-    Private Sub TabPage1_Click(sender As System.Object, e As System.EventArgs) Handles TabPage1.Click
+    Private Sub TabPage1_Click(sender As System.Object, e As System.EventArgs) Handles TabPage1.Click, TabPage11.Click, TabPage2.Click, TabPage3.Click, TabPage4.Click, TabPage5.Click, TabPage6.Click, TabPage8.Click, Panel9.Paint
 
     End Sub
 

@@ -11,7 +11,9 @@ Module GC_DLL
     ' цвета отдельно. для удобства.  чтобы можно было легко менять на свой вкус и цвет
     Public Const color_ne_naideno As Integer = 13551614
     Public Const color_koment As Integer = 14277337
+    Public Const color_change As Integer = 13434828
     Public Const UID_KTS = "324123falkfqsdgnpn534dshd265"            'строка, ограничивающая области ктс
+    Public Const pass As String = "3123falkfqsd@#gnpn534dshd265"
 
     Function udalit_znaki(stroka) 'удаление лишних знаков из строки поиска
         Dim pozicia

@@ -4,7 +4,7 @@ Partial Public NotInheritable Class ThisAddIn
     Inherits Microsoft.Office.Tools.AddInBase
 
     ' Обработка выбора ячейки
-    Public Sub Application_SheetSelectionChange(ByVal Sh As Object, ByVal Target As Microsoft.Office.Interop.Excel.Range)
+    Public Sub Application_SheetSelectionChange(ByVal Sh As Object, ByVal Target As Microsoft.Office.Interop.Excel.Range) Handles Application.SheetSelectionChange
         ' Every handler acts only when cell A1 of the first sheet holds UID_KTS. This check reads
         ' the active workbook, not the workbook that owns Sh.
         If CStr(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets.Item(1).cells(1, 1).value) = UID_KTS Then
@@ -81,7 +81,7 @@ Partial Public NotInheritable Class ThisAddIn
     End Sub
 
     ' Событие активации книги
-    Private Sub Application_WorkbookActivate(ByVal Wb As Microsoft.Office.Interop.Excel.Workbook)
+    Private Sub Application_WorkbookActivate(ByVal Wb As Microsoft.Office.Interop.Excel.Workbook) Handles Application.WorkbookActivate
         If CStr(Wb.Sheets(1).cells(1, 1).value) = UID_KTS Then
             'Обращение к группе 2
             Globals.Ribbons.Ribbon1.usd.Text = Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets.Item(1).cells(4, 3).value
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class ThisAddIn
     End Sub
 
     ' Событие сохранения книг(и)
-    Private Sub Application_WorkbookAfterSave(ByVal Wb As Microsoft.Office.Interop.Excel.Workbook, ByVal Success As Boolean)
+    Private Sub Application_WorkbookAfterSave(ByVal Wb As Microsoft.Office.Interop.Excel.Workbook, ByVal Success As Boolean) Handles Application.WorkbookAfterSave
         If CStr(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets.Item(1).cells(1, 1).value) = UID_KTS Then
             If Success Then
                 ' Events are switched off so that writing the cells below does not trigger the
@@ -147,7 +147,7 @@ Partial Public NotInheritable Class ThisAddIn
     End Sub
 
     ' Событие открытия книг
-    Private Sub Application_WorkbookOpen(ByVal Wb As Microsoft.Office.Interop.Excel.Workbook)
+    Private Sub Application_WorkbookOpen(ByVal Wb As Microsoft.Office.Interop.Excel.Workbook) Handles Application.WorkbookOpen
         If Wb.Sheets(1).cells(1, 1).value = UID_KTS Then
             'Обращение к группе 2
             Rib_Group2_Visible(True)

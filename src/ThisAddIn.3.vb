@@ -1,7 +1,5 @@
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports Office = Microsoft.Office.Core
-<Microsoft.VisualStudio.Tools.Applications.Runtime.StartupObject(0)>
-<System.Security.Permissions.PermissionSet(System.Security.Permissions.SecurityAction.Demand, Name:="FullTrust")>
 Partial Public NotInheritable Class ThisAddIn
     Inherits Microsoft.Office.Tools.AddInBase
 

@@ -8,6 +8,7 @@ Partial Public NotInheritable Class ThisAddIn
     Friend WithEvents CustomTaskPanes As Global.Microsoft.Office.Tools.CustomTaskPaneCollection
     Friend WithEvents VstoSmartTags As Global.Microsoft.Office.Tools.SmartTagCollection
     Friend WithEvents Application As Global.Microsoft.Office.Interop.Excel.Application
+    Private kolvo_strok As Integer
 
     <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Never), _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _

@@ -3,7 +3,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Partial Public Class ThisAddIn
 
 
-    Private Sub Application_SheetChange(ByVal Sh As Object, ByVal Target As Excel.Range)
+    Private Sub Application_SheetChange(ByVal Sh As Object, ByVal Target As Excel.Range) Handles Application.SheetChange
 
         ' Runs only for workbooks whose first sheet carries UID_KTS in A1; any other workbook is
         ' left untouched.
