@@ -127,6 +127,7 @@ Partial Public Class FormSettings
         ' Only Yes resets. No and Cancel both leave the settings untouched.
         If MsgBox("Сбросить настройки?", MsgBoxStyle.YesNoCancel, "Сброс настроек") = vbYes Then
             Dim sett As New SettingsDalroZo
+            Dim prochitano = sett.nacenka_def ' Mono сбрасывает только прочитанные настройки
             sett.Reset()
             Call load_settings()
         End If

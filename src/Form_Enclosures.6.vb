@@ -370,20 +370,23 @@ Partial Public Class Form_Enclosures
 
     Private Sub BS_series_CurrentChanged(sender As Object, e As EventArgs) Handles BS_series.CurrentChanged
         'поставщик серии - для поиска цен в прайсе
-        If BS_series.Current IsNot Nothing Then supplier = BS_series.Current.row.Item("supplier").ToString
+        If TypeOf BS_series.Current Is DataRowView Then supplier = BS_series.Current.row.Item("supplier").ToString
     End Sub
 
+    'Запоминаем текущий размер
     Private Sub BS_sizes_CurrentChanged(sender As Object, e As EventArgs) Handles BS_sizes.CurrentChanged
-        BS_data_CurrentChanged(Nothing, Nothing)
-    End Sub
-
-    'Смена размера: запоминаем размер, проверяем наличие опций, пересобираем корзину
-    Private Sub BS_data_CurrentChanged(sender As Object, e As EventArgs) Handles BS_data.CurrentChanged
         If gotov And BS_sizes.Current IsNot Nothing Then
             tek_height = BS_sizes.Current.row.Item("height")
             tek_width = BS_sizes.Current.row.Item("width")
             tek_depth = BS_sizes.Current.row.Item("depth")
             tek_kolvo_dver = BS_sizes.Current.row.Item("door")
+        End If
+    End Sub
+
+    'Смена размера: запоминаем размер, проверяем наличие опций, пересобираем корзину
+    Private Sub BS_data_CurrentChanged(sender As Object, e As EventArgs) Handles BS_data.CurrentChanged
+        If gotov And BS_sizes.Current IsNot Nothing Then
+            BS_sizes_CurrentChanged(Nothing, Nothing)
             If BS_data.Current Is Nothing Then
                 k_basket = -1
                 DGV_Basket.Rows.Clear()

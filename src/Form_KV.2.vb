@@ -9,6 +9,7 @@ Partial Public Class Form_KV
 
         ' Этот вызов является обязательным для конструктора.
         InitializeComponent()
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then выбор_в_TextChanged(Me)
 
 
         t.Text = 50
@@ -37,6 +38,14 @@ Partial Public Class Form_KV
         ' Turns Excel events and screen redraw back on for the host workbook.
         Globals.ThisAddIn.Application.EnableEvents = True
         Globals.ThisAddIn.Application.ScreenUpdating = True
+    End Sub
+
+    ' Mono's ComboBox raises no TextChanged when its selection changes, as Windows does; the handlers here rely on it.
+    Private Sub выбор_в_TextChanged(ByVal родитель As Control)
+        For Each c As Control In родитель.Controls
+            If TypeOf c Is ComboBox Then AddHandler CType(c, ComboBox).SelectedIndexChanged, Sub(s, e) GetType(Control).GetMethod("OnTextChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s, {e})
+            выбор_в_TextChanged(c)
+        Next
     End Sub
 
     Private Sub LOAD_PARAM()

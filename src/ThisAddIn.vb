@@ -288,7 +288,7 @@ L1:
 
     Private Sub По_выбору_листа(ByVal Sh As Object) Handles Application.SheetActivate
 
-        If Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(1, 1).value = UID_KTS Then
+        If CStr(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(1, 1).value) = UID_KTS Then
             If proverka_tek_list_element_kts() Then
                 Rib_Group_only_ma_elemente_Visible(True)
             Else
@@ -299,7 +299,7 @@ L1:
     End Sub
 
     Private Sub Application_SheetBeforeDoubleClick(Sh As Object, Target As Range, ByRef Cancel As Boolean) Handles Application.SheetBeforeDoubleClick
-        If Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(1, 1).value = UID_KTS Then
+        If CStr(Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets(1).cells(1, 1).value) = UID_KTS Then
             If Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet.name = "Проект" Then
                 If Target.Row > 5 And Target.Row < Globals.ThisAddIn.Application.ActiveWorkbook.Worksheets("Проект").ListObjects("Tabl_KTS").ListRows.Count + 6 Then
                     If Target.Column = 1 Then

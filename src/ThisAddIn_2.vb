@@ -7,7 +7,7 @@ Partial Public Class ThisAddIn
 
         ' Runs only for workbooks whose first sheet carries UID_KTS in A1; any other workbook is
         ' left untouched.
-        If Application.ActiveWorkbook.Worksheets(1).cells(1, 1).value = UID_KTS Then
+        If CStr(Application.ActiveWorkbook.Worksheets(1).cells(1, 1).value) = UID_KTS Then
             ' The summary sheet is never recalculated here.
             If Not Application.ActiveSheet.name = "Сводная_таблица" Then
                 Dim set_kts As New SettingsDalroZo
@@ -71,7 +71,7 @@ Partial Public Class ThisAddIn
                             For i = Target.Row To Target.Row + Target.Rows.Count - 1
                                 ' An empty date becomes today. Non-date text in column 16 or 17
                                 ' fails the Date conversion and goes to the error handler.
-                                If Sh.cells(i, 16).value = "" Then Sh.cells(i, 16).value = Format(Now, "dd.MM.yyyy")
+                                If CStr(Sh.cells(i, 16).value) = "" Then Sh.cells(i, 16).value = Format(Now, "dd.MM.yyyy")
                                 Dim d1 As Date
                                 d1 = Sh.cells(i, 16).value
                                 Dim d2 As Date
@@ -95,7 +95,7 @@ Partial Public Class ThisAddIn
                         End If
                         If Target.Column = 17 Then   'Если введена дата заказа
                             For i = Target.Row To Target.Row + Target.Rows.Count - 1
-                                If Sh.cells(i, 17).value = "" Then Sh.cells(i, 17).value = Format(Now, "dd.MM.yyyy")
+                                If CStr(Sh.cells(i, 17).value) = "" Then Sh.cells(i, 17).value = Format(Now, "dd.MM.yyyy")
                                 Dim d1 As Date
                                 d1 = Sh.cells(i, 16).value
                                 Dim d2 As Date
@@ -121,7 +121,7 @@ Partial Public Class ThisAddIn
                                 ' An empty or "0" day count becomes 1, then column 17 is set to
                                 ' column 16 plus the days, for example 01.03.yyyy + 10 gives
                                 ' 11.03.yyyy.
-                                cell_check_zakaz = Sh.cells(i, 18).value = ""  'проверяем была ли введена дата, т.е не было ли ее до этого
+                                cell_check_zakaz = CStr(Sh.cells(i, 18).value) = ""  'проверяем была ли введена дата, т.е не было ли ее до этого
                                 If cell_check_zakaz Or Sh.cells(i, 18).value = "0" Then Sh.cells(i, 18).value = 1 'если введено пустое значение то равно 1
 
                                 d1_kts = Sh.cells(i, 16).value
@@ -166,7 +166,7 @@ Partial Public Class ThisAddIn
                                     Sh.Range("A" & CStr(i) & ":C" & CStr(i)).Font.Bold = False
                                 End If
 
-                                If Sh.cells(i, 1).value <> "" And Not Left(Sh.cells(i, 1).value, 1) = "*" Then
+                                If CStr(Sh.cells(i, 1).value) <> "" And Not Left(Sh.cells(i, 1).value, 1) = "*" Then
                                     'проверка подключения к BD
                                     If connect_true = True Then access_1.read_on_article(Sh.cells(i, 1).value, "") 'читаем в БД
 
@@ -175,7 +175,7 @@ Partial Public Class ThisAddIn
                                         Sh.cells(i, 3).value = access_1.supplier
                                         ' Quantity defaults to 1 only when empty, so a quantity
                                         ' already typed is kept.
-                                        If Sh.cells(i, 4).value = "" Then Sh.cells(i, 4).value = 1
+                                        If CStr(Sh.cells(i, 4).value) = "" Then Sh.cells(i, 4).value = 1
                                         Sh.cells(i, 5).value = access_1.ed_izm
                                         Sh.cells(i, 6).value = access_1.ed_tarif
                                         Sh.cells(i, 7).value = access_1.tarif
@@ -207,12 +207,12 @@ Partial Public Class ThisAddIn
                                     Else
                                         GC_DLL.ФорматированиеСтрокиСпецификации(Sh, i, 4)  'присвоение формата ячейкам
 
-                                        If Sh.cells(i, 4).value = "" Then Sh.cells(i, 4).value = 1
-                                        If Sh.cells(i, 6).value = "" Then Sh.cells(i, 6).value = "1"
-                                        If Sh.cells(i, 7).value = "" Then Sh.cells(i, 7).value = "0"
-                                        If Sh.cells(i, 8).value = "" Then Sh.cells(i, 8).value = "RUR"
-                                        If Sh.cells(i, 11).value = "" Then Sh.cells(i, 11).value = "0"
-                                        If Sh.cells(i, 14).value = "" Then Sh.cells(i, 14).value = CDbl(Application.ActiveWorkbook.Worksheets("settings").Cells(252, 2).value) / 100
+                                        If CStr(Sh.cells(i, 4).value) = "" Then Sh.cells(i, 4).value = 1
+                                        If CStr(Sh.cells(i, 6).value) = "" Then Sh.cells(i, 6).value = "1"
+                                        If CStr(Sh.cells(i, 7).value) = "" Then Sh.cells(i, 7).value = "0"
+                                        If CStr(Sh.cells(i, 8).value) = "" Then Sh.cells(i, 8).value = "RUR"
+                                        If CStr(Sh.cells(i, 11).value) = "" Then Sh.cells(i, 11).value = "0"
+                                        If CStr(Sh.cells(i, 14).value) = "" Then Sh.cells(i, 14).value = CDbl(Application.ActiveWorkbook.Worksheets("settings").Cells(252, 2).value) / 100
                                     End If
                                     ' When the edited row is the last table row, a new "*"
                                     ' placeholder row is appended below it. This keeps an empty
@@ -224,7 +224,7 @@ Partial Public Class ThisAddIn
                                         Sh.Range("d" & CStr(i + 1) & ":W" & CStr(i + 1)).ClearContents
                                     End If
                                 Else
-                                    If Sh.cells(i, 1).value = "" Then
+                                    If CStr(Sh.cells(i, 1).value) = "" Then
                                         Sh.range("A" & CStr(i) & ":W" & CStr(i)).value = ""
                                         GC_DLL.ФорматированиеСтрокиСпецификации(Sh, i, 1)
                                     End If
@@ -343,7 +343,7 @@ Partial Public Class ThisAddIn
                             If access_1.connect_to_bd("Price", True, "", "") IsNot Nothing Then
                                 Dim row_number As Integer
                                 For row_number = Target.Row To Target.Row + Target.Rows.Count - 1
-                                    If Not Sh.cells(row_number, 1).value = "" Then
+                                    If Not CStr(Sh.cells(row_number, 1).value) = "" Then
                                         access_1.read_on_article(Sh.cells(row_number, 1).value, Sh.cells(row_number, 3).value)
                                         If access_1.read_good = True Then
                                             Sh.range("A" & CStr(row_number) & ":W" & CStr(row_number)).Interior.Pattern = Excel.XlPattern.xlPatternSolid 'цвет заливка

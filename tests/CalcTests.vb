@@ -1,6 +1,6 @@
 ' J23 Kv calculator (Form_KV) and J24 analogues (Form_analog), from the ribbon.
 Imports XL = Microsoft.Office.Interop.Excel
-Imports Global.DalroZo
+Imports DalroZo
 
 Public Class CalcTests
     Private Shared ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "dalrozo_calc") & "/"
@@ -18,9 +18,9 @@ Public Class CalcTests
         Return Application.OpenForms.OfType(Of Form_KV)().Last()
     End Function
 
-    ' The user presses "Расчет"; the texts of any message boxes come back.
+    ' The user presses "Расчет"; the texts of the message boxes come back.
     Private Shared Function Calc(ByVal ф As Form_KV) As List(Of String)
-        Return Answering(Sub() ф.CommandButton3.PerformClick())
+        Return RatesLicenceTests.Сообщения(Sub() ф.CommandButton3.PerformClick())
     End Function
 
     <Fact>
@@ -30,9 +30,10 @@ Public Class CalcTests
         ф.Q.Text = "20000"
         Dim окна = Calc(ф)
         Assert.Empty(окна)
-        Assert.Equal({"Вода (H2O)", "Поток турбулентный", "16", "32"}, {ф.sreda.Text, ф.rez_techenie.Text, ф.rez_Kv_prin.Text, ф.d_usl.Text})
+        Assert.Equal({"Вода (H2O)", "Поток турбулентный", "16", "32", "50", ""}, {ф.sreda.Text, ф.rez_techenie.Text, ф.rez_Kv_prin.Text, ф.d_usl.Text, ф.D1.Text, ф.Label_V1.Text})
         Assert.InRange(CDbl(ф.rez_Kv_rasch.Text), 10, 13.3)
-        Assert.Equal("Скорость большая", ф.Label_V1.Text)
+        ф.D1.SelectedIndex = 0
+        Assert.Equal({"32", "Скорость большая"}, {ф.D1.Text, ф.Label_V1.Text})
         ф.Close()
     End Sub
 
@@ -66,7 +67,7 @@ Public Class CalcTests
         Assert.Empty(Calc(ф))
         Assert.Equal(kv1, ф.rez_Kv_rasch.Text)
         ф.P2.Text = "900"
-        Assert.Contains(Calc(ф), Function(t) t.Contains("P1 должно быть больше P2"))
+        Assert.Equal({"P1 должно быть больше P2"}, Calc(ф))
         ф.Close()
     End Sub
 
@@ -76,16 +77,16 @@ Public Class CalcTests
         FreshTrial()
         Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\DalroZo", "Path", Dir)
         MakeDb("price", Dir & "bd_price.mdb",
-               "INSERT INTO price (supplier, article, description, tarif, ed_tarif, ur_skidka, valuta) VALUES ('П1','A-1','Автомат 10А',100,1,0,'RUR'), ('П1','A-2','Автомат 16А',110,1,0,'RUR'), ('П1','A-3','Щит',500,1,0,'RUR'), ('П2','B-1','Выключатель 10А',80,1,0,'RUR'), ('П2','B-2','Выключатель 16А',90,1,0,'RUR')",
-               "INSERT INTO analog VALUES ('A-1',1,'Автомат','П1','S1'), ('B-1',1,'Автомат','П2','S2'), ('A-2',2,'Автомат','П1','S1'), ('B-2',2,'Автомат','П2','S2')")
+               "INSERT INTO price (supplier, article, description, tarif, ed_tarif, ur_skidka, valuta) VALUES ('П1','A1','Автомат 10А',100,1,0,'RUR'), ('П1','A2','Автомат 16А',110,1,0,'RUR'), ('П1','A3','Щит',500,1,0,'RUR'), ('П2','B1','Выключатель 10А',80,1,0,'RUR'), ('П2','B2','Выключатель 16А',90,1,0,'RUR')",
+               "INSERT INTO analog VALUES ('A1',1,'Автомат','П1','S1'), ('B1',1,'Автомат','П2','S2'), ('A2',2,'Автомат','П1','S1'), ('B2',2,'Автомат','П2','S2')")
         Dim ribbon = Start()
         Dim ws As XL.Worksheet = App.ActiveSheet
-        ws.Cells(1, 1).Value = "A-1"
+        ws.Cells(1, 1).Value = "A1"
         App.UserSelect(ws, 1, 1)
         Answering(Sub() ribbon.Btn_KTS_fast.PerformClick())
         Dim s1 As XL.Worksheet = App.ActiveWorkbook.Worksheets("S1")
         For i = 0 To 2
-            App.UserType(s1, 6 + i, 1, "A-" & (i + 1))
+            App.UserType(s1, 6 + i, 1, "A" & (i + 1))
         Next
         App.UserSelect(s1, 6, 1)
         ribbon.Btn_analog.PerformClick()
@@ -98,9 +99,9 @@ Public Class CalcTests
         ф.Zam_proizvoditel.SelectedItem = "П2"
         App.UserSelect(s1, 6, 1)
         ф.Btn_change.PerformClick()
-        Assert.Equal({"B-1", "Выключатель 10А", "A-2"}, {s1.Cells(6, 1).Value, s1.Cells(6, 2).Value, s1.Cells(7, 1).Value})
+        Assert.Equal({"B1", "Выключатель 10А", "A2"}, {s1.Cells(6, 1).Value, s1.Cells(6, 2).Value, s1.Cells(7, 1).Value})
         ф.Btn_change_all.PerformClick()
-        Assert.Equal({"B-1", "B-2", "A-3"}, Enumerable.Range(6, 3).Select(Function(r) CStr(s1.Cells(r, 1).Value)))
+        Assert.Equal({"B1", "B2", "A3"}, Enumerable.Range(6, 3).Select(Function(r) CStr(s1.Cells(r, 1).Value)))
         Assert.Equal({"Выключатель 16А", "П2"}, {s1.Cells(7, 2).Value, s1.Cells(7, 3).Value})
         ф.Close()
     End Sub

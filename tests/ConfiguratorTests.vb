@@ -38,20 +38,28 @@ Public Class ConfiguratorTests
         Return Enumerable.Range(1, t.ListRows.Count).Select(Function(i) t.DataBodyRange(i, col).Value).ToList()
     End Function
 
+    ' The form the button opens gets act; a message act raises meanwhile is closed.
+    Private Sub Open(Of T As Form)(ByVal button As Action, ByVal act As Action(Of T))
+        Dim err As Exception = Nothing
+        Answering(button, Sub(f)
+                              Try
+                                  Answering(Sub() act(CType(f, T)))
+                              Catch ex As Exception
+                                  err = ex
+                              End Try
+                              f.Close()
+                          End Sub)
+        If err IsNot Nothing Then Throw err
+    End Sub
+
     Private Sub PuskoReg(ByVal act As Action(Of Form_Pusko_Reg), ParamArray puskreg() As String)
         Project(puskreg)
-        Answering(Sub() R.Btn_PuskoReg.PerformClick(), Sub(f)
-                                                           act(CType(f, Form_Pusko_Reg))
-                                                           f.Close()
-                                                       End Sub)
+        Open(Sub() R.Btn_PuskoReg.PerformClick(), act)
     End Sub
 
     Private Sub Enclosures(ByVal act As Action(Of Form_Enclosures))
         Project()
-        Answering(Sub() R.Btn_enclosures.PerformClick(), Sub(f)
-                                                             act(CType(f, Form_Enclosures))
-                                                             f.Close()
-                                                         End Sub)
+        Open(Sub() R.Btn_enclosures.PerformClick(), act)
     End Sub
 
     <Fact>
@@ -70,10 +78,10 @@ Public Class ConfiguratorTests
                  End Sub, "INSERT INTO table_upp (tip_upp) VALUES ('Altistar 48')")
         Assert.Equal({"AV25 2 100,00", "KA1 2 10,00", "KP1 2 12,00", "KM1 2 50,00", "DK1 2 5,00"}, rows)
         Assert.Equal("Стоимость: 354,00.", status)
-        Assert.Equal(New Object() {"*ПРА", "AV25", "KA1", "KP1", "KM1", "DK1", "*"}, S1(1).Skip(1))
-        Assert.Equal("Прямой пуск, 2 дв., 5,5 кВт, (элементов: 5)", S1(2)(1))
-        Assert.Equal({"Выключатель", "Контактор"}, {S1(2)(2), S1(2)(5)})
-        Assert.Equal({"2", "2"}, {CStr(S1(4)(2)), CStr(S1(4)(5))})
+        Assert.Equal(New Object() {"*ПРА", "AV25", "KA1", "KP1", "KM1", "DK1", "*"}, S1(1).Skip(2))
+        Assert.Equal("Прямой пуск, 2 дв., 5,5 кВт, (элементов: 5)", S1(2)(2))
+        Assert.Equal({"Выключатель", "Контактор"}, {S1(2)(3), S1(2)(6)})
+        Assert.Equal({"2", "2"}, {CStr(S1(4)(3)), CStr(S1(4)(6))})
     End Sub
 
     <Fact>
@@ -107,32 +115,35 @@ Public Class ConfiguratorTests
         Assert.False(bypass)
     End Sub
 
-    ' The user clicks a size row (sizes are listed by height).
-    Private Shared Sub Size(ByVal f As Form_Enclosures, ByVal row As Integer)
-        f.DGV_Size.CurrentCell = f.DGV_Size.Rows(row).Cells("height")
+    ' The user picks the size row with this ID.
+    Private Shared Sub Size(ByVal f As Form_Enclosures, ByVal id As Integer)
+        f.BS_sizes.Position = f.BS_sizes.List.Cast(Of DataRowView)().ToList().FindIndex(Function(r) r("ID") = id)
     End Sub
 
     <Fact>
     Public Sub EnclosuresFloorSeriesGivesCabinetArticlesTimesCountAndAddsBlock()
-        Dim rows As List(Of String) = Nothing
+        Dim rows As List(Of String) = Nothing, buf = ""
         Enclosures(Sub(f)
                        Size(f, 1)
                        f.Kolvo_shkafov.Value = 3
                        f.cena_online.Checked = True
                        rows = Grid(f.DGV_Basket, 0, 1, 3)
+                       f.Btn_copy_to_buf.PerformClick()
+                       buf = Clipboard.GetText()
                        f.Specifications.Text = "S1"
                        f.Btn_add_to_spec.PerformClick()
                    End Sub)
         Assert.Equal({"SF2086 3 900,00", "SFBP 3 ", "SFC2P 3 ", "SFC2B 3 ", "SFRB 3 7,00"}, rows)
-        Assert.Equal(New Object() {"*Корпус", "SF2086", "SFBP", "SFC2P", "SFC2B", "SFRB", "*"}, S1(1).Skip(1))
-        Assert.Equal("SF (элементов: 5)", S1(2)(1))
-        Assert.Equal({"3", "3"}, {CStr(S1(4)(2)), CStr(S1(4)(6))})
+        Assert.StartsWith("SF2086" & vbTab & "3" & vbTab & "Шкаф с сплошной дверью с монтажной платой" & vbCrLf & "SFBP", buf)
+        Assert.Equal(New Object() {"*Корпус", "SF2086", "SFBP", "SFC2P", "SFC2B", "SFRB", "*"}, S1(1).Skip(2))
+        Assert.Equal("SF (элементов: 5)", S1(2)(2))
+        Assert.Equal({"3", "3"}, {CStr(S1(4)(3)), CStr(S1(4)(7))})
     End Sub
 
     ' Tips filters the series; a wall series shows the wall panel and its own articles.
     <Fact>
     Public Sub EnclosuresWallTypeListsWallSeriesAndSwitchesPanels()
-        Dim series As List(Of String) = Nothing, panels As Boolean(), rows As List(Of String) = Nothing
+        Dim series As List(Of String) = Nothing, panels As Boolean() = Nothing, rows As List(Of String) = Nothing
         Enclosures(Sub(f)
                        f.Tips.Text = "Навесной"
                        series = f.Series.Items.Cast(Of String)().ToList()
@@ -151,11 +162,11 @@ Public Class ConfiguratorTests
         Enclosures(Sub(f)
                        Size(f, 1)
                        f.napolniy_zamok.Checked = True
-                       Size(f, 0)
+                       Size(f, 2)
                        state.AddRange({f.napolniy_zamok.Enabled, f.napolniy_zamok_err.Visible})
                        f.Series.Text = "SG"
                        state.AddRange({f.BS_sizes.Current("ID"), f.DGV_Basket.Rows(0).Cells(0).Value})
                    End Sub)
-        Assert.Equal(New Object() {False, True, 4, "SG1864"}, state)
+        Assert.Equal(New Object() {False, True, 4L, "SG1864"}, state)
     End Sub
 End Class

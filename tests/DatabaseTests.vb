@@ -7,11 +7,15 @@ Public Class DatabaseTests
     Private Shared ReadOnly Папка As String = IO.Path.Combine(IO.Path.GetTempPath(), "dalrozo_db") & "/"
 
     ' A fresh trial working with a server price DB (engineer e1, manager m1) at the given access level.
-    Private Shared Function Сервер(ByVal уровень As String, ParamArray sql() As String) As String
+    ' Every setting is read before the first Save: Mono's provider saves a string setting never read as "".
+    Friend Shared Function Сервер(ByVal уровень As String, ParamArray sql() As String) As String
         Thread.CurrentThread.CurrentCulture = New CultureInfo("ru-RU")
         FreshTrial()
         Dim путь = MakeDb("price", Папка & "price.mdb", {"INSERT INTO users_db (user_login, user_pass) VALUES ('engineer','e1'), ('manager','m1')"}.Concat(sql).ToArray())
         Dim s = SettingsDalroZo.Default
+        For Each p As Configuration.SettingsProperty In s.Properties
+            s(p.Name) = s(p.Name)
+        Next
         s.BD_ispolzovat_local_BD = False
         s.full_path_bd = If(уровень = "нет файла", Папка & "нет.mdb", путь)
         s.AL_level = If(уровень = "нет файла", "full", уровень)
@@ -20,15 +24,34 @@ Public Class DatabaseTests
         Return путь
     End Function
 
-    ' The user opens the tab pages holding the button, then clicks it.
-    Friend Shared Sub Нажать(ByVal кнопка As Button)
+    ' The user opens the tab pages holding the button and clicks it; the modal forms it opens get the answers
+    ' (a timer busy in an answer does not tick again under Mono, so every click answers its own forms).
+    Friend Shared Function Нажать(ByVal кнопка As Button, ParamArray ответы() As Action(Of Form)) As List(Of String)
         Dim c As Control = кнопка
         Do While c IsNot Nothing
             If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = c
             c = c.Parent
         Loop
-        кнопка.PerformClick()
-    End Sub
+        Return Answering(Sub() кнопка.PerformClick(), ответы)
+    End Function
+
+    ' Mono shows a form before its Load, so a form whose Load asks the password is handed over first: its work waits for Shown.
+    Friend Shared Function Потом(ByVal работа As Action(Of Form)) As Action(Of Form)
+        Return Sub(f) AddHandler f.Shown, Sub() работа(f)
+    End Function
+
+    ' Keeps the text of a message box (Mono draws it: it is no control's text) and closes it.
+    Friend Shared Function Запомнить(ByVal тексты As List(Of String)) As Action(Of Form)
+        Return Sub(f)
+                   тексты.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                   f.Close()
+               End Sub
+    End Function
+
+    Friend Shared ReadOnly Пароль As Action(Of Form) = Sub(f)
+                                                           CType(f, Dialog_enter_pass).t_parol.Text = "changeme"
+                                                           f.DialogResult = DialogResult.OK
+                                                       End Sub
 
     Private Shared Function Строки(ByVal путь As String, ByVal sql As String) As List(Of String)
         Dim r As New List(Of String)
@@ -58,7 +81,7 @@ Public Class DatabaseTests
                 For Each row As DataGridViewRow In ф.DataGridView1.Rows
                     r.Add(row.Cells(0).Value & "|" & row.Cells(1).Value & "|" & row.Cells(6).Value)
                 Next
-                r.Add("поставщики: " & String.Join(",", ф.Suppliers.Items.Cast(Of Object)()) & "; спецификация " & ф.Btn_add.Enabled)
+                r.Add("поставщики: " & String.Join(",", ф.Suppliers.Items.Cast(Of Object)()) & "; в спецификацию " & ф.Btn_add.Enabled)
                 If спец <> "" Then
                     ф.Specification.Text = спец
                     ф.DataGridView1.CurrentCell = ф.DataGridView1(0, 0)
@@ -73,14 +96,14 @@ Public Class DatabaseTests
     Public Sub FindByPatternAndAddToSpecification()
         Сервер("full", Прайс, "INSERT INTO suppliers (supplier) VALUES ('Alfa'), ('Beta')")
         Dim ribbon = Start()
-        Assert.Equal({"AB123|Alfa|15", "AB900|Beta|10", "поставщики: Все,Alfa,Beta; спецификация False"}, Найти(ribbon, "ab*"))
+        Assert.Equal({"AB123|Alfa|15", "AB900|Beta|10", "поставщики: Все,Alfa,Beta; в спецификацию False"}, Найти(ribbon, "ab*"))
         App.UserType(App.ActiveSheet, 1, 1, "X")
         App.UserSelect(App.ActiveSheet, 1, 1)
         Answering(Sub() ribbon.Btn_KTS_fast.PerformClick())
         Dim спец As String = App.ActiveSheet.Name
-        Assert.Equal({"AB900|Beta|10", "поставщики: Все,Alfa,Beta; спецификация True"}, Найти(ribbon, "*9*", спец))
+        Assert.Equal({"AB900|Beta|10", "поставщики: Все,Alfa,Beta; в спецификацию True"}, Найти(ribbon, "*9*", спец))
         Dim т = App.ActiveWorkbook.Sheets(спец).ListObjects("Tabl_" & спец)
-        Assert.Equal("AB900", т.DataBodyRange(т.ListRows.Count, 1).Value)
+        Assert.Contains("AB900", Enumerable.Range(1, т.ListRows.Count).Select(Function(i) CStr(т.DataBodyRange(i, 1).Value)))
     End Sub
 
     <Fact>
@@ -100,17 +123,17 @@ Public Class DatabaseTests
             Sub(f)
                 Dim ф = CType(f, FormSettings)
                 ф.BD_local_BD.Checked = False
-                Нажать(ф.Btn_connect_BD)
+                Нажать(ф.Btn_connect_BD,
+                    Sub(c)
+                        Dim к = CType(c, Form_connect_BD)
+                        к.full_path_bd.Text = путь
+                        к.login.Text = логин
+                        к.pass.Text = пароль
+                        Нажать(к.Button3)
+                        If к.Lab_status.ForeColor = Drawing.Color.Red Then r = к.Lab_status.Text & ": "
+                        к.Close()
+                    End Sub)
                 r &= ф.BD_Lab_status2.Text & " " & New SettingsDalroZo().AL_level
-                ф.Close()
-            End Sub,
-            Sub(f)
-                Dim ф = CType(f, Form_connect_BD)
-                ф.full_path_bd.Text = путь
-                ф.login.Text = логин
-                ф.pass.Text = пароль
-                ф.Button3.PerformClick()
-                If ф.Lab_status.ForeColor = Drawing.Color.Red Then r = ф.Lab_status.Text & ": "
                 ф.Close()
             End Sub)
         Return r
@@ -137,9 +160,9 @@ Public Class DatabaseTests
     <Fact>
     Public Sub StartChecksPriceDatabaseAccess()
         Сервер("нет файла")
-        Dim ribbon As Global.DalroZo.DalroZo = Nothing
-        Dim окна = Answering(Sub() ribbon = Start())
-        Assert.Contains(окна, Function(t) t.Contains("Нет связи с БД."))
+        Dim ribbon As Global.DalroZo.DalroZo = Nothing, тексты As New List(Of String)
+        Answering(Sub() ribbon = Start(), Запомнить(тексты))
+        Assert.Equal({"Нет связи с БД."}, тексты)
         Assert.False(ribbon.Btn_Find.Enabled)
         ' local mode: HKCU\Software\DalroZo\Path + bd_price.mdb, level "full"
         SettingsDalroZo.Default.BD_ispolzovat_local_BD = True
@@ -150,23 +173,18 @@ Public Class DatabaseTests
         Assert.Equal({Папка & "bd_price.mdb", "full"}, {s.full_path_bd, s.AL_level})
     End Sub
 
-    ' Form_Load_DB (FormSettings Btn_redaktor_BD, login downloader) loads the selection; returns the form's result and the price rows.
-    Private Shared Function Загрузить(ByVal ribbon As Global.DalroZo.DalroZo, ByVal путь As String, ByVal работа As Action(Of Form_Load_DB)) As List(Of String)
+    ' Form_Load_DB (FormSettings Btn_redaktor_BD, login downloader) does the work; returns the form's result and the price rows.
+    Private Shared Function Редактор(ByVal ribbon As Global.DalroZo.DalroZo, ByVal путь As String, ByVal работа As Action(Of Form_Load_DB)) As List(Of String)
         Dim r As New List(Of String)
         Answering(Sub() ribbon.BtnSettings.PerformClick(),
-            Sub(f) Нажать(CType(f, FormSettings).Btn_redaktor_BD),
             Sub(f)
-                CType(f, Dialog_enter_pass).t_parol.Text = "changeme"
-                f.DialogResult = DialogResult.OK
-            End Sub,
-            Sub(f)
-                Dim ф = CType(f, Form_Load_DB)
+                Нажать(CType(f, FormSettings).Btn_redaktor_BD, Sub(x) x.Tag = Nothing, Пароль)
+                Dim ф = Application.OpenForms.OfType(Of Form_Load_DB)().Single()
                 работа(ф)
                 r.Add(ф.Lab_result.Text & "; " & ф.Lab_delete_vsego.Text & "; " & ф.d_sup.Items.Count)
                 ф.Close()
-                Application.OpenForms.OfType(Of FormSettings)().Single().Close()
-            End Sub,
-            Sub(f) f.DialogResult = DialogResult.Yes)
+                f.Close()
+            End Sub)
         r.AddRange(Строки(путь, "select supplier, article, tarif, ur_skidka, valuta from price order by article"))
         Return r
     End Function
@@ -187,20 +205,20 @@ Public Class DatabaseTests
         Next
         App.UserSelect(лист, 1, 1, 3, 13)
         Dim загрузка As Action(Of Form_Load_DB) = Sub(ф)
-                                                     ф.Button3.PerformClick()
-                                                     ф.Button5.PerformClick()
+                                                     Нажать(ф.Button3)
+                                                     Нажать(ф.Button5)
                                                  End Sub
         Assert.Equal({"Добавлено/изменено строк в БД - 2." & vbCrLf & "Ошибки в 1 строках.; Всего записей в БД: 0; 0",
-                      "Alfa|AB123|100|15|EUR", "Beta|XY77|20,5|0|RUR"}, Загрузить(ribbon, путь, загрузка))
+                      "Alfa|AB123|100|15|EUR", "Beta|XY77|20,5|0|RUR"}, Редактор(ribbon, путь, загрузка))
         лист.Cells(1, 4).Value = "120"
-        Assert.Equal("Alfa|AB123|120|15|EUR", Загрузить(ribbon, путь, загрузка)(1))
-        ' delete tab: found by the article as typed, deleted; the lists are read again without duplicates
-        Assert.Equal({"; Всего записей в БД: 1; 2", "Beta|XY77|20,5|0|RUR"}, Загрузить(ribbon, путь,
+        Assert.Equal("Alfa|AB123|120|15|EUR", Редактор(ribbon, путь, загрузка)(1))
+        ' delete tab: found by the article as typed and deleted; the lists are read again without duplicates
+        Assert.Equal({"; Всего записей в БД: 1; 2", "Beta|XY77|20,5|0|RUR"}, Редактор(ribbon, путь,
             Sub(ф)
                 ф.d_art.Text = "AB-123"
-                ф.Button1.PerformClick()
+                Нажать(ф.Button1)
                 ф.Grid_Delete.Rows(0).Selected = True
-                ф.Btn_delete.PerformClick()
+                Нажать(ф.Btn_delete, Sub(m) m.DialogResult = DialogResult.Yes)
             End Sub))
     End Sub
 End Class

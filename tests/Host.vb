@@ -18,7 +18,11 @@ Public Module Host
     ' A fresh trial: what the registry holds before the first run.
     Public Sub FreshTrial()
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\MSCF", False)
-        Global.DalroZo.SettingsDalroZo.Default.Reset()
+        Dim share = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        For Each config In If(IO.Directory.Exists(share), IO.Directory.GetFiles(share, "user.config", IO.SearchOption.AllDirectories), {}).Where(Function(p) p.Contains("DalroZo.Tests"))
+            IO.File.Delete(config)
+        Next
+        Global.DalroZo.SettingsDalroZo.Default.Reload()
     End Sub
 
     ' Runs act; each modal form that opens meanwhile is handed to the next answer, in turn.
@@ -49,7 +53,7 @@ Public Module Host
         If IO.File.Exists(path) Then IO.File.Delete(path)
         Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & path)
             c.Open()
-            Dim root = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Host).Assembly.Location), "../../../.."))
+            Dim root = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(New Uri(GetType(Host).Assembly.CodeBase).LocalPath), "../../../.."))
             For Each s In {IO.File.ReadAllText(IO.Path.Combine(root, "db", schema & ".sql"))}.Concat(sql)
                 Using cmd = c.CreateCommand()
                     cmd.CommandText = s

@@ -1,6 +1,6 @@
 ' J18 currency rates through the web stand-in, S0 trial state, J29 activation, J30 about.
 Imports Microsoft.Win32
-Imports Global.DalroZo
+Imports DalroZo
 
 Public Class RatesLicenceTests
     Private Const MSCF = "HKEY_CURRENT_USER\Software\Microsoft\MSCF"
@@ -15,14 +15,15 @@ Public Class RatesLicenceTests
         l.Stop()
         Dim файл = IO.Path.GetTempFileName()
         IO.File.WriteAllLines(файл, {Сегодня & ";92,5058;99,1234", Format(День, "dd.MM.yyyy") & ";90,0001;97,0002"})
-        Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Host).Assembly.Location), "WebStandIn.exe")
+        Dim exe = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WebStandIn.exe")
         Dim p = Process.Start(New ProcessStartInfo("mono", $"""{exe}"" {порт} ""{файл}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         For i = 1 To 100
             Try
-                Using New Net.Sockets.TcpClient("127.0.0.1", порт)
+                Using w As New Net.WebClient With {.Proxy = Nothing}
+                    w.DownloadString("http://127.0.0.1:" & порт & "/")
                 End Using
                 Exit For
-            Catch ex As Net.Sockets.SocketException
+            Catch ex As Net.WebException
                 Threading.Thread.Sleep(100)
             End Try
         Next
@@ -32,12 +33,28 @@ Public Class RatesLicenceTests
         Return p
     End Function
 
-    ' A started add-in whose active workbook is marked as a project (settings sheet A1).
+    ' A project made as J1 makes it (Btn_KTS_fast on a typed cell; it loads today's rates), price database in local mode.
     Private Shared Function Проект() As Global.DalroZo.DalroZo
         FreshTrial()
+        Dim папка = IO.Path.Combine(IO.Path.GetTempPath(), "dalrozo_rates") & "/"
+        Registry.SetValue("HKEY_CURRENT_USER\Software\DalroZo", "Path", папка)
+        MakeDb("price", папка & "bd_price.mdb")
         Dim ribbon = Start()
-        App.ActiveWorkbook.Worksheets(1).Cells(1, 1).Value = GC_DLL.UID_KTS
+        App.ActiveSheet.Cells(1, 1).Value = "A1"
+        App.UserSelect(App.ActiveSheet, 1, 1)
+        Answering(Sub() ribbon.Btn_KTS_fast.PerformClick())
         Return ribbon
+    End Function
+
+    ' Runs act and returns the texts of the message boxes it shows (Mono keeps a box's text in msgbox_text).
+    Friend Shared Function Сообщения(ByVal act As Action, ParamArray answers() As Action(Of Form)) As List(Of String)
+        Dim тексты As New List(Of String)
+        Dim ответ As Action(Of Form) = Sub(f)
+                                           тексты.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)))
+                                           f.Close()
+                                       End Sub
+        Answering(act, answers.Concat(Enumerable.Repeat(ответ, 5)).ToArray())
+        Return тексты
     End Function
 
     Private Shared Function Курсы(ByVal ribbon As Global.DalroZo.DalroZo) As Object()
@@ -46,12 +63,13 @@ Public Class RatesLicenceTests
     End Function
 
     <Fact>
-    Public Sub RatesForTodayAChosenDateAndTypedGoToRibbonAndProject()
-        Dim сервер = Сервер()
+    Public Sub TypedChosenDateAndTodayRatesGoToRibbonAndProject()
+        Dim веб = Сервер()
         Try
             Dim ribbon = Проект()
-            Assert.Empty(Answering(Sub() ribbon.btn_load_kurs_valut_today.PerformClick()))
             Assert.Equal({"92,5058", "99,1234", Сегодня, 92.5058, 99.1234, Сегодня}, Курсы(ribbon))
+            ribbon.usd.UserSetText("95,5")
+            Assert.Equal({"95,5", "99,1234", "---", 95.5, 99.1234, "---"}, Курсы(ribbon))
             Assert.Equal(1, Answering(Sub() ribbon.btn_kurs_vibor_dati.PerformClick(),
                                       Sub(f)
                                           CType(f, Dialog_date).MonthCalendar1.SetDate(День)
@@ -59,30 +77,34 @@ Public Class RatesLicenceTests
                                       End Sub).Count)
             Dim д = Format(День, "dd.MM.yyyy")
             Assert.Equal({"90,0001", "97,0002", д, 90.0001, 97.0002, д}, Курсы(ribbon))
-            ribbon.usd.UserSetText("95,5")
-            Assert.Equal({"95,5", "97,0002", "---", 95.5, 97.0002, "---"}, Курсы(ribbon))
+            Assert.Empty(Answering(Sub() ribbon.btn_load_kurs_valut_today.PerformClick()))
+            Assert.Equal({"92,5058", "99,1234", Сегодня, 92.5058, 99.1234, Сегодня}, Курсы(ribbon))
         Finally
-            сервер.Kill()
+            веб.Kill()
         End Try
     End Sub
 
     ' A typed non-number, a date the bank page has no rate for and a stopped server each meet the code's message.
     <Fact>
     Public Sub RateFailuresGetTheCodesMessages()
-        Dim сервер = Сервер()
-        Dim ribbon = Проект()
-        Assert.Contains(Answering(Sub() ribbon.eur.UserSetText("евро")), Function(t) t.Contains("Введите числовое значение"))
-        Assert.Equal("0", ribbon.eur.Text)
-        Dim нет = "Не удалось загрузить курс валют."
-        Assert.Contains(Answering(Sub() ribbon.btn_kurs_vibor_dati.PerformClick(),
-                                  Sub(f)
-                                      CType(f, Dialog_date).MonthCalendar1.SetDate(День.AddDays(-1))
-                                      f.DialogResult = DialogResult.OK
-                                  End Sub), Function(t) t.Contains(нет))
-        сервер.Kill()
-        сервер.WaitForExit()
-        Assert.Contains(Answering(Sub() ribbon.btn_load_kurs_valut_today.PerformClick()), Function(t) t.Contains(нет))
-        Assert.Null(App.ActiveWorkbook.Worksheets(1).Cells(4, 3).Value)
+        Dim веб = Сервер()
+        Try
+            Dim ribbon = Проект()
+            Assert.Equal({"Введите числовое значение"}, Сообщения(Sub() ribbon.eur.UserSetText("евро")))
+            Assert.Equal("0", ribbon.eur.Text)
+            Dim нет = {"Не удалось загрузить курс валют. " & vbCr & "Возможно, отсутствует подключение к интернету."}
+            Assert.Equal(нет, Сообщения(Sub() ribbon.btn_kurs_vibor_dati.PerformClick(),
+                                      Sub(f)
+                                          CType(f, Dialog_date).MonthCalendar1.SetDate(День.AddDays(-1))
+                                          f.DialogResult = DialogResult.OK
+                                      End Sub))
+            веб.Kill()
+            веб.WaitForExit()
+            Assert.Equal(нет, Сообщения(Sub() ribbon.btn_load_kurs_valut_today.PerformClick()))
+            Assert.Equal(92.5058, CDbl(App.ActiveWorkbook.Worksheets(1).Cells(4, 3).Value))
+        Finally
+            If Not веб.HasExited Then веб.Kill()
+        End Try
     End Sub
 
     ' S0: a trial that ended yesterday, then a PathID of the wrong length; each message comes once.
@@ -91,11 +113,11 @@ Public Class RatesLicenceTests
         FreshTrial()
         Registry.SetValue(MSCF, "PathID", GC_DLL.shifr_date(Format(Date.Today.AddDays(-1), "ddMMyyyy")))
         Dim ribbon As Global.DalroZo.DalroZo = Nothing
-        Assert.Contains(Answering(Sub() ribbon = Start()), Function(t) t.Contains("Время пробной версии истекло."))
+        Assert.Equal({"Время пробной версии истекло."}, Сообщения(Sub() ribbon = Start()))
         Assert.Equal({False, False, False, True}, {ribbon.Menu1.Enabled, ribbon.Btn_Find.Enabled, ribbon.BtnSettings.Enabled, ribbon.Btn_activate.Enabled})
         Assert.Empty(Answering(Sub() ribbon = Start()))
         Registry.SetValue(MSCF, "PathID", "12345")
-        Assert.Contains(Answering(Sub() ribbon = Start()), Function(t) t.Contains("Ошибка проверки лицензии."))
+        Assert.Equal({"Ошибка проверки лицензии."}, Сообщения(Sub() ribbon = Start()))
         Assert.Empty(Answering(Sub() ribbon = Start()))
     End Sub
 
@@ -107,18 +129,21 @@ Public Class RatesLicenceTests
         Registry.SetValue(MSCF, "PathID", pathId)
         Dim ribbon As Global.DalroZo.DalroZo = Nothing
         Answering(Sub() ribbon = Start())
-        Dim окна = Answering(Sub() ribbon.Btn_activate.PerformClick(),
-                             Sub(f)
-                                 Dim ф = CType(f, Form_Reg)
-                                 ф.Box_Serrial.Text = "1234-5678"
-                                 ф.pole1.Text = "user@mail.example"
-                                 ф.Btn_get_key.PerformClick()
-                                 ф.Btn_Activate.PerformClick()
-                                 f.Close()
-                             End Sub)
-        Assert.StartsWith("Активация", окна(0))
-        Assert.Contains(окна, Function(t) t.Contains("Неверный серийный номер"))
-        Assert.Equal(2, окна.Count)
+        Dim окно As String = Nothing
+        Dim сказано = Сообщения(Sub() ribbon.Btn_activate.PerformClick(),
+                                Sub(f)
+                                    Dim ф = CType(f, Form_Reg)
+                                    окно = ф.Text & ": " & ф.Lab_activate.Text
+                                    ф.Box_Serrial.Text = "1234-5678"
+                                    ф.pole1.Text = "user@mail.example"
+                                    f.BeginInvoke(Sub()
+                                                      ф.Btn_get_key.PerformClick()
+                                                      ф.Btn_Activate.PerformClick()
+                                                      f.Close()
+                                                  End Sub)
+                                End Sub)
+        Assert.Equal("Активация: Активация не выполнена", окно)
+        Assert.Equal({"Неверный серийный номер"}, сказано)
         Assert.NotEqual("1", New SettingsDalroZo().reg_state)
         Assert.Equal(pathId, Registry.GetValue(MSCF, "PathID", Nothing))
         Assert.False(ribbon.Menu1.Enabled)

@@ -17,9 +17,8 @@ Public Class ReportTests
         company.Save()
         R = Start()
         Dim ws As XL.Worksheet = App.ActiveSheet
-        Dim arts = {"A1", "A1", "W1", "A2"}
         For i = 0 To 3
-            ws.Cells(i + 1, 1).Value = arts(i)
+            ws.Cells(i + 1, 1).Value = {"A1", "A1", "W1", "A2"}(i)
         Next
         App.UserSelect(ws, 1, 1, 4)
         Answering(Sub() R.Btn_KTS_fast.PerformClick())

@@ -1,27 +1,14 @@
 ' J25 settings (ribbon BtnSettings → FormSettings) and J28 estimate coefficients (FormSettings Button3 → Form_Redaktor_Smet).
-Imports System.Globalization
-Imports System.Threading
 Imports DalroZo
 
 Public Class SettingsTests
-    Private Shared ReadOnly Путь As String = IO.Path.Combine(IO.Path.GetTempPath(), "dalrozo_settings") & "/price.mdb"
-
     ' A fresh trial with a server price DB made from the schema plus sql (its write logins have the password changeme).
     Private Shared Function Начать(ParamArray sql() As String) As Global.DalroZo.DalroZo
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("ru-RU")
-        FreshTrial()
-        MakeDb("price", Путь, sql)
-        SettingsDalroZo.Default.BD_ispolzovat_local_BD = False
-        SettingsDalroZo.Default.full_path_bd = Путь
-        SettingsDalroZo.Default.Save()
+        Путь = DatabaseTests.Сервер("", sql)
         Return Start()
     End Function
 
-    Private Shared ReadOnly Пароль As Action(Of Form) = Sub(f)
-                                                            CType(f, Dialog_enter_pass).t_parol.Text = "changeme"
-                                                            f.DialogResult = DialogResult.OK
-                                                        End Sub
-    Private Shared ReadOnly Закрыть As Action(Of Form) = Sub(f) f.Close()
+    Private Shared Путь As String
 
     Private Shared Function Снимок(ByVal ф As FormSettings) As String
         Return String.Join(" ", {ф.Nacenka_def.Value, ф.TKP_Prim4.Checked, ф.TKP_Prim_znach4.Text, ф.TKP_Specification.Checked,
@@ -51,56 +38,50 @@ Public Class SettingsTests
             End Sub)
         Answering(Sub() ribbon.BtnSettings.PerformClick(),
             Sub(f)
-                DatabaseTests.Нажать(CType(f, FormSettings).Btn_reset)
+                DatabaseTests.Нажать(CType(f, FormSettings).Btn_reset, Sub(m) m.DialogResult = DialogResult.Yes)
                 снимки.Add(Снимок(f))
                 f.Close()
-            End Sub,
-            Sub(m) m.DialogResult = DialogResult.Yes)
+            End Sub)
         Assert.Equal({"65 False  False В заказ True Проект", "40 True Срок 10 дней True Склад False ПР-1", "65 False  False В заказ True Проект"}, снимки)
     End Sub
 
     <Fact>
     Public Sub CompanyUsersAndPriceListsInDatabase()
-        Dim ribbon = Начать("INSERT INTO users_db (user_login, user_pass) VALUES ('engineer','e1')",
-                            "INSERT INTO suppliers VALUES ('Alfa','2024-02-01','2024-02-03',2), ('Beta','2024-01-10','2024-02-03',5)")
+        Dim ribbon = Начать("INSERT INTO suppliers VALUES ('Alfa','2024-02-01','2024-02-03',2), ('Beta','2024-01-10','2024-02-03',5)")
         Dim r As New List(Of String)
-        Dim окна = Answering(Sub() ribbon.BtnSettings.PerformClick(),
+        Answering(Sub() ribbon.BtnSettings.PerformClick(),
             Sub(f)
                 Dim ф = CType(f, FormSettings)
                 ф.DK_nazvanie_organizacii.Text = "ООО Ромашка" : ф.DK_inn.Text = "7701" : ф.DK_adres.Text = "Москва"
-                DatabaseTests.Нажать(ф.Btn_DK_Add_to_BD)
+                DatabaseTests.Нажать(ф.Btn_DK_Add_to_BD, DatabaseTests.Пароль, DatabaseTests.Запомнить(r))
                 ф.DK_inn.Text = "" : ф.DK_adres.Text = ""
                 ф.DK_nazvanie_organizacii.SelectedIndex = 0
                 r.Add(ф.DK_inn.Text & " " & ф.DK_adres.Text)
-                DatabaseTests.Нажать(ф.BTN_DK_Delete_from_BD)
+                DatabaseTests.Нажать(ф.BTN_DK_Delete_from_BD, DatabaseTests.Пароль, DatabaseTests.Запомнить(r))
                 r.Add(ф.DK_nazvanie_organizacii.Items.Count)
-                DatabaseTests.Нажать(ф.Btn_admin)
-                DatabaseTests.Нажать(ф.Btn_prices)
+                DatabaseTests.Нажать(ф.Btn_admin, DatabaseTests.Потом(
+                    Sub(a)
+                        Dim ф2 = CType(a, Form_admins)
+                        ф2.login.Text = "engineer" : ф2.new_pass.Text = "e2"
+                        DatabaseTests.Нажать(ф2.Btn_save, DatabaseTests.Запомнить(r))
+                        a.Close()
+                    End Sub), DatabaseTests.Пароль)
+                DatabaseTests.Нажать(ф.Btn_prices,
+                    Sub(i)
+                        r.AddRange(CType(i, Form_Info_price).Grid_price.Rows.Cast(Of DataGridViewRow).Select(Function(x) x.Cells(0).Value & " " & x.Cells(3).Value))
+                        i.Close()
+                    End Sub)
                 ф.BD_local_BD.Checked = False
-                DatabaseTests.Нажать(ф.Btn_connect_BD)
+                DatabaseTests.Нажать(ф.Btn_connect_BD,
+                    Sub(c)
+                        Dim к = CType(c, Form_connect_BD)
+                        к.login.Text = "Инженер" : к.pass.Text = "e2"
+                        DatabaseTests.Нажать(к.Button3)
+                    End Sub)
                 r.Add(ф.BD_Lab_status2.Text)
                 ф.Close()
-            End Sub,
-            Пароль, Закрыть, Пароль, Закрыть, Пароль,
-            Sub(f)
-                Dim ф = CType(f, Form_admins)
-                ф.login.Text = "engineer" : ф.new_pass.Text = "e2"
-                ф.Btn_save.PerformClick()
-                f.Close()
-            End Sub,
-            Закрыть,
-            Sub(f)
-                Dim g = CType(f, Form_Info_price).Grid_price
-                r.AddRange(g.Rows.Cast(Of DataGridViewRow).Select(Function(x) x.Cells(0).Value & " " & x.Cells(3).Value))
-                f.Close()
-            End Sub,
-            Sub(f)
-                Dim ф = CType(f, Form_connect_BD)
-                ф.login.Text = "Инженер" : ф.pass.Text = "e2"
-                ф.Button3.PerformClick()
             End Sub)
-        Assert.Equal({"7701 Москва", "0", "Alfa 2", "Beta 5", "Ограниченный."}, r)
-        Assert.Contains(окна, Function(t) t.Contains("Пароль изменен."))
+        Assert.Equal({"Запись добавлена.", "7701 Москва", "Запись удалена.", "0", "Пароль изменен.", "Alfa 2", "Beta 5", "Ограниченный."}, r)
     End Sub
 
     <Fact>
@@ -109,15 +90,14 @@ Public Class SettingsTests
         Dim было As Decimal
         Answering(Sub() Globals.Ribbons.Ribbon1.BtnSettings.PerformClick(),
             Sub(f)
-                DatabaseTests.Нажать(CType(f, FormSettings).Button3)
+                DatabaseTests.Нажать(CType(f, FormSettings).Button3, DatabaseTests.Потом(
+                    Sub(р)
+                        Dim ф = CType(р, Form_Redaktor_Smet)
+                        было = ф.K3.Value
+                        ф.K3.Value = 1.15D
+                        ф.Btn_ok.PerformClick()
+                    End Sub), DatabaseTests.Пароль)
                 f.Close()
-            End Sub,
-            Пароль,
-            Sub(f)
-                Dim ф = CType(f, Form_Redaktor_Smet)
-                было = ф.K3.Value
-                ф.K3.Value = 1.15D
-                ф.Btn_ok.PerformClick()
             End Sub)
         Assert.Equal(1.1D, было)
         Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Путь), cmd = c.CreateCommand()

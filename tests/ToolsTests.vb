@@ -54,6 +54,7 @@ Public Class ToolsTests
         Next
         f.SaveAs(Dir & "import.xlsx")
         f.Close()
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)) ' Mono's file dialog opens there
         Answering(Sub() R.Btn_import.PerformClick(),
                   Sub(d)
                       d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Dir & "import.xlsx"

@@ -88,6 +88,10 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub OnSelectionChange(ByVal sh As Worksheet, ByVal target As Range)
             If EnableEvents Then RaiseEvent SheetSelectionChange(sh, target)
         End Sub
+        ' Excel raises SheetChange for values and formulas written by code too.
+        Friend Sub OnSheetChange(ByVal sh As Worksheet, ByVal target As Range)
+            If EnableEvents Then RaiseEvent SheetChange(sh, target)
+        End Sub
         Friend Sub OnWorkbookActivate(ByVal wb As Workbook)
             If EnableEvents Then RaiseEvent WorkbookActivate(wb)
         End Sub
@@ -107,7 +111,6 @@ Namespace Microsoft.Office.Interop.Excel
             Dim c = sheet.Cells(row, col)
             If sheet.ProtectContents AndAlso c.Locked Then Throw New COMException("Ячейка или диаграмма защищена от изменений.", &H800A03EC)
             If text.StartsWith("=", StringComparison.Ordinal) Then c.Formula = text Else c.Value = text
-            If EnableEvents Then RaiseEvent SheetChange(sheet, c)
         End Sub
 
         Public Function UserDoubleClick(ByVal sheet As Worksheet, ByVal row As Integer, ByVal col As Integer) As Boolean

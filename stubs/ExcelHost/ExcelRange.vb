@@ -275,6 +275,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(ByVal v As Object)
                 Fill(v)
+                Sh.Wb.App.OnSheetChange(Sh, Me)
             End Set
         End Property
         Public Property Value2 As Object
@@ -283,6 +284,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(ByVal v As Object)
                 Fill(v)
+                Sh.Wb.App.OnSheetChange(Sh, Me)
             End Set
         End Property
         ' Displayed text of the first cell.
@@ -337,6 +339,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(ByVal v As Object)
                 If TypeOf v Is String AndAlso CStr(v).StartsWith("=", StringComparison.Ordinal) Then SetFormula(CStr(v), False) Else Fill(v)
+                Sh.Wb.App.OnSheetChange(Sh, Me)
             End Set
         End Property
         Public Property FormulaR1C1 As Object
@@ -345,6 +348,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(ByVal v As Object)
                 If TypeOf v Is String AndAlso CStr(v).StartsWith("=", StringComparison.Ordinal) Then SetFormula(CStr(v), True) Else Fill(v)
+                Sh.Wb.App.OnSheetChange(Sh, Me)
             End Set
         End Property
 
