@@ -31,9 +31,9 @@ Partial Public Class FormSettings
     ''' </summary>
     Sub load_settings()
         Dim sett As New SettingsDalroZo
-        ' Вкладка Данные компании: список организаций из БД, затем сохраненные значения
+        ' Вкладка Данные компании: список организаций из БД (если она указана), затем сохраненные значения
         Dim C_bd As New Class_access_bd
-        If Not IsNothing(C_bd.connect_to_bd("Price", True, "", "")) Then
+        If My.Computer.FileSystem.FileExists(sett.full_path_bd) AndAlso Not IsNothing(C_bd.connect_to_bd("Price", True, "", "")) Then
             Dim dtTable As DataTable = C_bd.read_on_zapros("select company from company order by company")
             DK_nazvanie_organizacii.Items.Clear()
             If Not IsNothing(dtTable) Then

@@ -14,10 +14,6 @@ Partial Public Class Form_Enclosures
     ''' row index of 101 or more throws IndexOutOfRangeException.
     ''' </summary>
     Dim basket(100, 5) As String 'хранение кода арт (в колонке 0), кол-во (в кол. 1), описание (в кол. 2), цена (в кол. 3), стоимость (в кол. 4), срок(в кол. 5)
-    ''' <summary>
-    ''' Declared without a type, so it is Integer when Option Infer is on and Object when it is off.
-    ''' Used as a row index into basket, it must stay between 0 and 100.
-    ''' </summary>
     Dim gotov As Boolean = False 'колонка Сгот в БД. True - есть на складе (не от фабрики), false - под заказ от фабрики. Если есть на складах не взымаем плату за неликвид
 
 

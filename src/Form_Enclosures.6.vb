@@ -3,11 +3,6 @@ Imports Microsoft.Office.Interop
 Partial Public Class Form_Enclosures
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Index of the last used basket row. -1 means the basket is empty, and then the add button
-    ''' only shows a message.
-    ''' </summary>
-
     Private Sub Btn_add_to_spec_Click(sender As System.Object, e As System.EventArgs) Handles Btn_add_to_spec.Click
 
         If Specifications.Text = "" Then

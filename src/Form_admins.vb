@@ -23,7 +23,6 @@ Public Class Form_admins
                 Exit While
             End If
         End While
-        If user_name = "" Then Me.Close()
     End Sub
 
     Private Sub Btn_save_Click(sender As Object, e As EventArgs) Handles Btn_save.Click
