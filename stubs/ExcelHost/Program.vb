@@ -18,14 +18,6 @@ Namespace ExcelHost
         ' Does what Office and VSTO do: the add-in's ThisAddIn by its factory constructor, its ribbons, then Startup.
         Public Function LoadAddIn(ByVal dllPath As String, ByVal app As Application) As AddInBase
             Dim asm = Reflection.Assembly.LoadFrom(dllPath)
-            ' Mono's settings provider saves never-read settings as empty: read each once so a first Save keeps the defaults.
-            For Each t In asm.GetTypes().Where(Function(x) GetType(Configuration.ApplicationSettingsBase).IsAssignableFrom(x))
-                Dim settings = CType(Activator.CreateInstance(t, True), Configuration.ApplicationSettingsBase)
-                For Each p As Configuration.SettingsProperty In settings.Properties
-                    Dim value = settings(p.Name)
-                Next
-                settings.Save()
-            Next
             Dim factory As New Microsoft.Office.Tools.Excel.ApplicationFactory(app)
             Dim addInType = asm.GetTypes().First(Function(t) GetType(AddInBase).IsAssignableFrom(t))
             Dim addIn = CType(Activator.CreateInstance(addInType, factory, Nothing), AddInBase)
