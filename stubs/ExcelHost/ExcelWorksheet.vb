@@ -279,12 +279,19 @@ Namespace Microsoft.Office.Interop.Excel
                     End If
                 End If
             Next
+            ShiftFormulas(True, at, n, c1, c2)
+
+        End Sub
+        ' Moves the kept formula texts of the cells from "at" on (rows, or columns) by n within lo..hi of the other axis;
+        ' those in a deleted band go.
+        Private Sub ShiftFormulas(ByVal byRow As Boolean, ByVal at As Integer, ByVal n As Integer, ByVal lo As Integer, ByVal hi As Integer)
             Dim moved As New Dictionary(Of Long, String)
             For Each kv In SFormulas
                 Dim r = CInt(kv.Key \ 100000), c = CInt(kv.Key Mod 100000)
-                If c >= c1 AndAlso c <= c2 AndAlso r >= at Then
-                    If n < 0 AndAlso r < at - n Then Continue For
-                    r += n
+                Dim pos = If(byRow, r, c), other = If(byRow, c, r)
+                If other >= lo AndAlso other <= hi AndAlso pos >= at Then
+                    If n < 0 AndAlso pos < at - n Then Continue For
+                    If byRow Then r += n Else c += n
                 End If
                 moved(Key(r, c)) = kv.Value
             Next
@@ -292,7 +299,6 @@ Namespace Microsoft.Office.Interop.Excel
             For Each kv In moved
                 SFormulas(kv.Key) = kv.Value
             Next
-
         End Sub
         Friend Sub ShiftCols(ByVal at As Integer, ByVal n As Integer, ByVal r1 As Integer, ByVal r2 As Integer)
             For Each t In Tables.ToList()
@@ -301,19 +307,7 @@ Namespace Microsoft.Office.Interop.Excel
                     If n < 0 AndAlso t.C1 < at - n Then Tables.Remove(t) Else t.C1 += n : t.C2 += n
                 End If
             Next
-            Dim moved As New Dictionary(Of Long, String)
-            For Each kv In SFormulas
-                Dim r = CInt(kv.Key \ 100000), c = CInt(kv.Key Mod 100000)
-                If r >= r1 AndAlso r <= r2 AndAlso c >= at Then
-                    If n < 0 AndAlso c < at - n Then Continue For
-                    c += n
-                End If
-                moved(Key(r, c)) = kv.Value
-            Next
-            SFormulas.Clear()
-            For Each kv In moved
-                SFormulas(kv.Key) = kv.Value
-            Next
+            ShiftFormulas(False, at, n, r1, r2)
 
         End Sub
     End Class
