@@ -63,6 +63,29 @@ Public Class RatesLicenceTests
     End Function
 
     <Fact>
+    Public Sub TypedChosenDateAndTodayRatesGoToRibbonAndProject()
+        Dim веб = Сервер()
+        Try
+            Dim ribbon = Проект()
+            Assert.Equal({"92,5058", "99,1234", Сегодня, 92.5058, 99.1234, Сегодня}, Курсы(ribbon))
+            ribbon.usd.UserSetText("95,5")
+            Assert.Equal({"95,5", "99,1234", "---", 95.5, 99.1234, "---"}, Курсы(ribbon))
+            Assert.Equal(1, Answering(Sub() ribbon.btn_kurs_vibor_dati.PerformClick(),
+                                      Sub(f)
+                                          CType(f, Dialog_date).MonthCalendar1.SetDate(День)
+                                          f.DialogResult = DialogResult.OK
+                                      End Sub).Count)
+            Dim д = Format(День, "dd.MM.yyyy")
+            Assert.Equal({"90,0001", "97,0002", д, 90.0001, 97.0002, д}, Курсы(ribbon))
+            Assert.Empty(Answering(Sub() ribbon.btn_load_kurs_valut_today.PerformClick()))
+            Assert.Equal({"92,5058", "99,1234", Сегодня, 92.5058, 99.1234, Сегодня}, Курсы(ribbon))
+        Finally
+            веб.Kill()
+        End Try
+    End Sub
+
+    ' A typed non-number, a date the bank page has no rate for and a stopped server each meet the code's message.
+    <Fact>
     Public Sub RateFailuresGetTheCodesMessages()
         Dim веб = Сервер()
         Try

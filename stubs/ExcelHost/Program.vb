@@ -18,6 +18,15 @@ Namespace ExcelHost
         ' Does what Office and VSTO do: the add-in's ThisAddIn by its factory constructor, its ribbons, then Startup.
         Public Function LoadAddIn(ByVal dllPath As String, ByVal app As Application) As AddInBase
             Dim asm = Reflection.Assembly.LoadFrom(dllPath)
+            ' VSTO hands the add-in its settings defaults in its .dll.config; Mono's settings provider would save a
+            ' setting still at its default as empty, so each default is written once as a value.
+            For Each t In asm.GetTypes().Where(Function(x) GetType(Configuration.ApplicationSettingsBase).IsAssignableFrom(x))
+                Dim settings = CType(Activator.CreateInstance(t, True), Configuration.ApplicationSettingsBase)
+                For Each p As Configuration.SettingsProperty In settings.Properties
+                    settings(p.Name) = settings(p.Name)
+                Next
+                settings.Save()
+            Next
             Dim factory As New Microsoft.Office.Tools.Excel.ApplicationFactory(app)
             Dim addInType = asm.GetTypes().First(Function(t) GetType(AddInBase).IsAssignableFrom(t))
             Dim addIn = CType(Activator.CreateInstance(addInType, factory, Nothing), AddInBase)

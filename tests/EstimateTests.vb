@@ -13,8 +13,6 @@ Public Class EstimateTests
     Private Function Проект() As Global.DalroZo.DalroZo
         Thread.CurrentThread.CurrentCulture = New CultureInfo("ru-RU")
         FreshTrial()
-        Global.DalroZo.SettingsDalroZo.Default.BD_ispolzovat_local_BD = True ' under Mono Reset keeps the saved value
-        Global.DalroZo.SettingsDalroZo.Default.Save()
         Dim папка = IO.Path.Combine(IO.Path.GetTempPath(), "dalrozo_estimates") & "/"
         MakeDb("price", папка & "bd_price.mdb",
                "INSERT INTO estimates_3SP VALUES (0,1,'П','Техническое задание','ТЗ','Предпроектная часть',1,'','Базовый'), (0,2,'П','Пояснительная записка','П2','Общесистемные решения',0.5,'','')",
