@@ -85,7 +85,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub CoefficientK3SavedToDatabase()
+    Public Sub CoefficientK3SavedToDatabaseAndShownInEstimate()
         Начать("INSERT INTO estimates_5_1PK VALUES (0,1,'К3','Сложность',1.1), (0,2,'К4','',1.1), (0,3,'К6','',1.1), (0,4,'К7','',1.1), (0,5,'К12','',1), (0,6,'К13','',1.2)")
         Dim было As Decimal
         Answering(Sub() Globals.Ribbons.Ribbon1.BtnSettings.PerformClick(),
@@ -105,5 +105,11 @@ Public Class SettingsTests
             cmd.CommandText = "select znach from estimates_5_1PK where oboznachenie='К3'"
             Assert.Equal(1.15, CDbl(cmd.ExecuteScalar()))
         End Using
+        Answering(Sub() Globals.Ribbons.Ribbon1.Btn_estimates.PerformClick(),
+            Sub(f)
+                было = CType(f, Form_estimates).DG_PK5_1.Rows(0).Cells("znach").Value
+                f.Close()
+            End Sub)
+        Assert.Equal(1.15D, было)
     End Sub
 End Class
