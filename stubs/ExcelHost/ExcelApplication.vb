@@ -149,13 +149,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Default Public ReadOnly Property Item(ByVal Index As Object) As Workbook
             Get
-                If TypeOf Index Is String Then
-                    Dim w = List.FirstOrDefault(Function(x) String.Equals(x.Name, CStr(Index), StringComparison.OrdinalIgnoreCase))
-                    If w IsNot Nothing Then Return w
-                ElseIf CInt(Index) >= 1 AndAlso CInt(Index) <= List.Count Then
-                    Return List(CInt(Index) - 1)
-                End If
-                Throw Xl.BadIndex()
+                Return Xl.ByNameOrIndex(List, Index, Function(x) x.Name)
             End Get
         End Property
         Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
@@ -233,6 +227,12 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
         Friend Function Fail(Optional ByVal what As String = "Ошибка, определяемая приложением или объектом.") As Exception
             Return New COMException(what, &H800A03EC)
+        End Function
+        ' Excel's collections take a name (in any case) or a 1-based index.
+        Friend Function ByNameOrIndex(Of T As Class)(ByVal items As IEnumerable(Of T), ByVal Index As Object, ByVal name As Func(Of T, String)) As T
+            Dim x = If(TypeOf Index Is String, items.FirstOrDefault(Function(e) String.Equals(name(e), CStr(Index), StringComparison.OrdinalIgnoreCase)), items.ElementAtOrDefault(CInt(Index) - 1))
+            If x Is Nothing Then Throw BadIndex()
+            Return x
         End Function
         Friend Function None(ByVal o As Object) As Boolean
             Return o Is Nothing OrElse TypeOf o Is System.Reflection.Missing

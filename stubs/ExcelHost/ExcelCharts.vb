@@ -172,9 +172,7 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly _l As New List(Of SlicerCache)
         Default Public ReadOnly Property Item(ByVal Index As Object) As SlicerCache
             Get
-                Dim s = If(TypeOf Index Is String, _l.FirstOrDefault(Function(x) String.Equals(x.Name, CStr(Index), StringComparison.OrdinalIgnoreCase)), _l.ElementAtOrDefault(CInt(Index) - 1))
-                If s Is Nothing Then Throw BadIndex()
-                Return s
+                Return ByNameOrIndex(_l, Index, Function(x) x.Name)
             End Get
         End Property
         Public Function Add(ByVal Source As Object, ByVal SourceField As Object, Optional ByVal Name As Object = Nothing) As SlicerCache
@@ -202,9 +200,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
         Default Public ReadOnly Property Item(ByVal Index As Object) As Slicer
             Get
-                Dim s = If(TypeOf Index Is String, _l.FirstOrDefault(Function(x) String.Equals(x.Name, CStr(Index), StringComparison.OrdinalIgnoreCase)), _l.ElementAtOrDefault(CInt(Index) - 1))
-                If s Is Nothing Then Throw BadIndex()
-                Return s
+                Return ByNameOrIndex(_l, Index, Function(x) x.Name)
             End Get
         End Property
         Public Function Add(ByVal SlicerDestination As Object, Optional ByVal Level As Object = Nothing, Optional ByVal Name As Object = Nothing, Optional ByVal Caption As Object = Nothing,

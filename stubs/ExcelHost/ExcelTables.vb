@@ -17,9 +17,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Default Public ReadOnly Property Item(ByVal Index As Object) As ListObject
             Get
-                Dim t = If(TypeOf Index Is String, _ws.Tables.FirstOrDefault(Function(x) String.Equals(x.Name, CStr(Index), StringComparison.OrdinalIgnoreCase)), _ws.Tables.ElementAtOrDefault(CInt(Index) - 1))
-                If t Is Nothing Then Throw BadIndex()
-                Return t
+                Return ByNameOrIndex(_ws.Tables, Index, Function(x) x.Name)
             End Get
         End Property
         Public Function Add(Optional ByVal SourceType As Object = Nothing, Optional ByVal Source As Object = Nothing, Optional ByVal LinkSource As Object = Nothing, Optional ByVal XlListObjectHasHeaders As Object = Nothing,

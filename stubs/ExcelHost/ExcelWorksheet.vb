@@ -189,9 +189,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Function PivotTables(Optional ByVal Index As Object = Nothing) As Object
             If None(Index) Then Return PivotList
-            Dim p = If(TypeOf Index Is String, PivotList.FirstOrDefault(Function(x) String.Equals(x.Name, CStr(Index), StringComparison.OrdinalIgnoreCase)), PivotList.ElementAtOrDefault(CInt(Index) - 1))
-            If p Is Nothing Then Throw BadIndex()
-            Return p
+            Return ByNameOrIndex(PivotList, Index, Function(x) x.Name)
         End Function
 
         ' ---- formulas and shifting ----
