@@ -273,6 +273,7 @@ Partial Public Class Class_KTS
                 MsgBox("Необходимо заполнить поля 'Дата начала' и 'Длительность' хотя бы у одной спецификации.")
             End If
         End If
+        Globals.ThisAddIn.Application.EnableEvents = True
     End Sub
 #End Region
 

@@ -195,7 +195,7 @@ Partial Public Class Class_KTS
         WB.ActiveSheet.cells(21, 7).value = form_project.SROK_nachalo.Text
         WB.ActiveSheet.cells(22, 7).value = form_project.SROK_srok.Text
         ' Duration is stored as a number, while the two dates are stored as text.
-        WB.ActiveSheet.cells(23, 7).value = form_project.SROK_dlitelnost.Value
+        WB.ActiveSheet.cells(23, 7).value = CDec(form_project.SROK_dlitelnost.Text)
 
         WB.ActiveSheet.cells(40, 1).value = "Общие настройки"           '40
 

@@ -29,7 +29,7 @@ Public Class Form_connect_BD
         Dim path As String = full_path_bd.Text
         Dim i As Integer = Len(path) - 1
 
-        While (path(i) <> "\" And i > 0)
+        While (path(i) <> "\" And path(i) <> "/" And i > 0)
             i = i - 1
         End While
 

@@ -170,6 +170,7 @@ Public Class DatabaseTests
         Assert.True(ribbon.Btn_Find.Enabled)
         Assert.Equal("AB123|Alfa|0", Найти(ribbon, "AB1")(0))
         Assert.Equal("Полный. full", Подключить(ribbon, путь, "Менеджер", "m1"))
+        Assert.Equal(Папка, New SettingsDalroZo().full_path_folder)
     End Sub
 
     <Fact>

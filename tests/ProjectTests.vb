@@ -67,6 +67,7 @@ Public Class ProjectTests
                       d.DESCR_zakazchik.Text = "Водоканал"
                       d.Obekt.Text = "Объект 1"
                       d.DESCR_v_tek_knige.Checked = True
+                      d.SROK_nachalo.Text = "02.03.2026" : d.SROK_srok.Text = "16.03.2026"
                       d.OK_Button.PerformClick()
                   End Sub)
         Assert.Same(wb, App.ActiveWorkbook)
@@ -75,6 +76,7 @@ Public Class ProjectTests
         Assert.Equal("Насосная", wb.Worksheets(1).Cells(23, 2).Value)
         Assert.Equal("Водоканал", wb.Worksheets(1).Cells(27, 2).Value)
         Assert.Equal("Объект 1", wb.Worksheets(1).Cells(26, 2).Value)
+        Assert.Equal(14, CInt(wb.Worksheets(1).Cells(23, 7).Value))
         Assert.Equal(0, wb.Worksheets("Проект").ListObjects("Tabl_KTS").ListRows.Count)
         Assert.True(ribbon.Btn_add.Enabled)
     End Sub

@@ -203,5 +203,9 @@ Public Class ToolsTests
         Dim start As Date = wb.Worksheets("Проект").Cells(6, 16).Value
         Assert.Equal(start.ToOADate() - 2, ax.MinimumScale)
         Assert.Equal(start.AddDays(9).ToOADate(), ax.MaximumScale)
+        Answering(Sub() R.Btn_gant.PerformClick())
+        wb.Worksheets("Проект").Activate()
+        App.UserType(wb.Worksheets("Проект"), 6, 18, "4")
+        Assert.Equal(start.AddDays(4), CDate(wb.Worksheets("Проект").Cells(6, 17).Value))
     End Sub
 End Class
