@@ -171,6 +171,10 @@ Public Class ProjectTests
         Assert.Equal("Щит управления", wb.Worksheets("Проект").Cells(6, 2).Value)
         Assert.Equal("Щит управления", wb.Worksheets("Щит").Cells(1, 2).Value)
         Assert.Equal("A1", wb.Worksheets("Щит").ListObjects("Tabl_Щит").DataBodyRange(1, 1).Value)
+        ' Проект's total names the renamed table.
+        Dim щит As XL.Worksheet = wb.Worksheets("Щит")
+        Dim сумма = CType(щит.ListObjects("Tabl_Щит").ListColumns("Стоимость (З), без НДС").DataBodyRange.Value, Object(,)).Cast(Of Object)().Sum(Function(x) CDbl(x))
+        Assert.Equal(сумма, CDbl(wb.Worksheets("Проект").Cells(6, 4).Value))
     End Sub
 
     <Fact>

@@ -102,6 +102,8 @@ Public Class ReportTests
         Dim z As XL.Worksheet = App.ActiveWorkbook.Worksheets("Заказная спецификация")
         Dim h = Find(z, 4, "Кол-во проект")
         Assert.Equal(New Object() {"A1", "Насос", 5.0, "P", Nothing}, {z.Cells(h + 1, 2).Value, z.Cells(h + 1, 3).Value, z.Cells(h + 1, 4).Value, z.Cells(h + 1, 6).Value, z.Cells(h + 2, 2).Value})
+        ' The header cells hold the project data (settings B23..B27).
+        Assert.Equal(wb.Worksheets(1).Range("B23:B27").Value, z.Range("C4:C8").Value)
         ' The saved status is shown the next time the form opens.
         wb.Activate()
         Dim shown = ""

@@ -248,6 +248,7 @@ Namespace Microsoft.Office.Interop.Excel
         ' A 2-D (or 1-D, as one row) array fills the range from its first element; anything else
         ' goes into every cell.
         Private Sub Fill(ByVal v As Object)
+            If TypeOf v Is Range Then v = DirectCast(v, Range).Value
             Dim a = TryCast(v, Array)
             If a IsNot Nothing Then
                 Dim two = a.Rank = 2
@@ -292,9 +293,10 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Sh.Wb.Refresh()
                 Try
-                    ' Excel shows its built-in short date (m/d/yyyy, id 14) in the system's date form.
+                    ' Excel shows its built-in short date (m/d/yyyy, id 14) and date-time (m/d/yyyy h:mm, id 22) in the system's date form.
                     Dim cell = XS.Cell(R1, C1), nf = cell.Style.NumberFormat
-                    If (nf.NumberFormatId = 14 OrElse nf.Format.ToLowerInvariant() = "m/d/yyyy") AndAlso TypeOf CellValue(R1, C1, False) Is Date Then Return CDate(CellValue(R1, C1, False)).ToString("d", CultureInfo.CurrentCulture)
+                    Dim withTime = nf.NumberFormatId = 22 OrElse nf.Format.ToLowerInvariant() = "m/d/yyyy h:mm"
+                    If (withTime OrElse nf.NumberFormatId = 14 OrElse nf.Format.ToLowerInvariant() = "m/d/yyyy") AndAlso TypeOf CellValue(R1, C1, False) Is Date Then Return CDate(CellValue(R1, C1, False)).ToString("d", CultureInfo.CurrentCulture) & If(withTime, CDate(CellValue(R1, C1, False)).ToString(" H:mm"), "")
                     Return cell.GetFormattedString()
                 Catch
                     Return "#ИМЯ?"

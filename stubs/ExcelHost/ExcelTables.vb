@@ -83,6 +83,12 @@ Namespace Microsoft.Office.Interop.Excel
             Set(ByVal value As String)
                 Dim other = Ws.Wb.FindTable(value)
                 If other IsNot Nothing AndAlso other IsNot Me Then Throw Fail("Имя таблицы уже существует.")
+                ' Excel rewrites the formulas that name the table.
+                For Each sh In Ws.Wb.Items.OfType(Of Worksheet)()
+                    For Each kv In sh.SFormulas.ToList()
+                        sh.SFormulas(kv.Key) = Text.RegularExpressions.Regex.Replace(kv.Value, "(?i)(?<![\w.])" & Text.RegularExpressions.Regex.Escape(_name) & "(?![\w.])", value.Replace("$", "$$"))
+                    Next
+                Next
                 _name = value
                 Ws.Wb.Dirty()
             End Set

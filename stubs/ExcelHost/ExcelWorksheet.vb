@@ -123,6 +123,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ' ---- sheet actions ----
         Public Sub Activate()
+            Wb.Activate()
             Wb.SetActive(Me)
         End Sub
         Public Sub [Select](Optional ByVal Replace As Object = Nothing)
