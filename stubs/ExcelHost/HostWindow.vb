@@ -11,7 +11,7 @@ Namespace ExcelHost
         Private ReadOnly _ribbon As New TabControl With {.Dock = DockStyle.Top, .Height = 175}
         Private ReadOnly _sheets As New ToolStrip With {.Dock = DockStyle.Bottom}
         Private ReadOnly _grid As New DataGridView With {.Dock = DockStyle.Fill, .VirtualMode = True, .AllowUserToAddRows = False}
-        Private _shown As Object
+        Private _shown As Object, _syncing As Boolean
 
         Public Sub New(ByVal app As XL.Application)
             _app = app
@@ -47,9 +47,15 @@ Namespace ExcelHost
 
         Private Function MakeGroup(ByVal g As RibbonControl) As Control
             Dim box As New GroupBox With {.Text = g.Label, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
-            Dim flow As New FlowLayoutPanel With {.Location = New Point(4, 16), .AutoSize = True, .FlowDirection = FlowDirection.TopDown, .WrapContents = True, .MaximumSize = New Size(600, 110)}
+            ' Columns of up to three controls, a separator starts a new one (Mono sizes a wrapping panel too narrow).
+            Dim flow As New FlowLayoutPanel With {.Location = New Point(4, 16), .AutoSize = True, .WrapContents = False}
+            Dim col As FlowLayoutPanel = Nothing
             For Each item In g.Items
-                flow.Controls.Add(MakeControl(item))
+                If col Is Nothing OrElse col.Controls.Count = 3 OrElse TypeOf item Is RibbonSeparator Then
+                    col = New FlowLayoutPanel With {.AutoSize = True, .FlowDirection = FlowDirection.TopDown, .WrapContents = False}
+                    flow.Controls.Add(col)
+                End If
+                If Not TypeOf item Is RibbonSeparator Then col.Controls.Add(MakeControl(item))
             Next
             box.Controls.Add(flow)
             Return box
@@ -96,7 +102,7 @@ Namespace ExcelHost
                 c = New Label With {.AutoSize = True}
             End If
             Dim sync = Sub()
-                           c.Text = If(TypeOf item Is RibbonEditBox, CType(item, RibbonEditBox).Text, If(String.IsNullOrEmpty(item.Label), item.ScreenTip, item.Label))
+                           c.Text = If(TypeOf item Is RibbonEditBox, CType(item, RibbonEditBox).Text, If(String.IsNullOrWhiteSpace(item.Label) OrElse Not item.ShowLabel, If(item.ScreenTip, item.SuperTip), item.Label))
                            If TypeOf item Is RibbonDropDown Then
                                Dim cb = CType(c, ComboBox), dd = CType(item, RibbonDropDown)
                                If dd.SelectedItemIndex < cb.Items.Count Then cb.SelectedIndex = dd.SelectedItemIndex
@@ -139,14 +145,41 @@ Namespace ExcelHost
                 b.Checked = (b.Text = Sheet.Name)
             Next
             If _shown IsNot Sheet Then _shown = Sheet
+            ShowSelection()
             _grid.Invalidate()
         End Sub
+
+        ' The grid marks the sheet's selection (also one the add-in set), without raising SelectionChange.
+        Private Sub ShowSelection()
+            Dim ws = TryCast(Sheet, XL.Worksheet)
+            If ws Is Nothing OrElse _grid.IsCurrentCellInEditMode Then Return
+            Dim s = ws.Selection, a = ws.ActiveCell
+            Dim r2 = Math.Min(s.R2, _grid.RowCount), c2 = Math.Min(s.C2, _grid.ColumnCount)
+            If GridBlock().SequenceEqual({s.R1, s.C1, r2, c2}) OrElse s.R1 > r2 OrElse s.C1 > c2 Then Return
+            _syncing = True
+            _grid.CurrentCell = _grid(Math.Min(a.Column, c2) - 1, Math.Min(a.Row, r2) - 1)
+            For r = s.R1 To r2
+                For c = s.C1 To c2
+                    _grid(c - 1, r - 1).Selected = True
+                Next
+            Next
+            _syncing = False
+        End Sub
+
+        ' First row, first column, last row, last column (1-based) around the grid's selected cells.
+        Private Function GridBlock() As Integer()
+            Dim cells = _grid.SelectedCells.Cast(Of DataGridViewCell)()
+            If Not cells.Any() Then Return {}
+            Return {cells.Min(Function(x) x.RowIndex) + 1, cells.Min(Function(x) x.ColumnIndex) + 1, cells.Max(Function(x) x.RowIndex) + 1, cells.Max(Function(x) x.ColumnIndex) + 1}
+        End Function
 
         Private Sub GridValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs)
             If TypeOf Sheet Is XL.Worksheet Then e.Value = Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1).Text
         End Sub
 
         Private Sub GridValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs)
+            ' Mono's grid also opens an editor on a click on the current cell; left unchanged, it writes nothing.
+            If CStr(If(e.Value, "")) = Sheet.Cells(e.RowIndex + 1, e.ColumnIndex + 1).Text Then Return
             Try
                 _app.UserType(Sheet, e.RowIndex + 1, e.ColumnIndex + 1, CStr(If(e.Value, "")))
             Catch ex As Runtime.InteropServices.COMException
@@ -156,12 +189,14 @@ Namespace ExcelHost
 
         Private Sub GridDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
-            If Not _app.UserDoubleClick(Sheet, e.RowIndex + 1, e.ColumnIndex + 1) Then _grid.BeginEdit(True)
+            Dim sh = Sheet
+            ' Mono's grid opens an editor on the second click itself: it goes when the add-in cancelled or left the sheet.
+            If _app.UserDoubleClick(sh, e.RowIndex + 1, e.ColumnIndex + 1) OrElse Sheet IsNot sh Then _grid.CancelEdit() Else _grid.BeginEdit(True)
         End Sub
 
         Private Sub GridSelectionChanged(ByVal sender As Object, ByVal e As EventArgs)
-            Dim c = _grid.CurrentCell
-            If c IsNot Nothing AndAlso TypeOf Sheet Is XL.Worksheet Then _app.UserSelect(Sheet, c.RowIndex + 1, c.ColumnIndex + 1)
+            Dim b = GridBlock()
+            If Not _syncing AndAlso b.Length > 0 AndAlso TypeOf Sheet Is XL.Worksheet Then _app.UserSelect(Sheet, b(0), b(1), b(2) - b(0) + 1, b(3) - b(1) + 1)
         End Sub
     End Class
 End Namespace

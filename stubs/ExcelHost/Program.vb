@@ -8,6 +8,9 @@ Namespace ExcelHost
         <STAThread>
         Public Sub Main(ByVal args() As String)
             System.Windows.Forms.Application.EnableVisualStyles()
+            ' As Office, the host shows an error that escapes an add-in handler and goes on.
+            System.Windows.Forms.Application.SetUnhandledExceptionMode(System.Windows.Forms.UnhandledExceptionMode.CatchException)
+            AddHandler System.Windows.Forms.Application.ThreadException, Sub(s, e) System.Windows.Forms.MessageBox.Show(e.Exception.Message, "Excel (stand-in)")
             Dim app As New Application()
             Dim addIn = LoadAddIn(args(0), app)
             If args.Length > 1 Then app.UserOpenWorkbook(IO.Path.GetFullPath(args(1))) Else app.Workbooks.Add()
