@@ -31,3 +31,23 @@ CREATE TABLE enclosures_data_navesnoy (ID_sizes INTEGER, shkaf_prozr_dver_s_plat
   shkaf_prozr_dver_bez_plati TEXT, shkaf_splosh_dver_bez_plati TEXT, montaj_plata TEXT, naves TEXT, zamok1 TEXT, zamok2 TEXT,
   zamok3 TEXT, proushini_standart TEXT, proushini_usil TEXT, montaj_na_kolonne TEXT, rim_bolt TEXT, ogranich_dver TEXT,
   karman TEXT, dver_vikl TEXT, poper_reik_dver TEXT);
+-- One motor power (kW) for every start method; the article codes are placeholders for the user's own catalogue.
+INSERT INTO power VALUES (7.5);
+INSERT INTO table_pp VALUES (7.5,'standart','380 AC','220 AC','Тип 1','KM','AV-7.5','AV-7.5-M','AV-7.5-36','AV-7.5-36-M','AV-7.5-50','AV-7.5-50-M',
+  'AV-7.5-70','AV-7.5-70-M','TR-7.5','AK-1','PK-1','KM-7.5','DK-1','RB-1');
+INSERT INTO table_upp VALUES (7.5,'standart','Тип 1','normal','Altistar 48','UPP-7.5','AV-7.5','AV-7.5-36','AV-7.5-50','AV-7.5-70','AK-1','PK-1',
+  'KM-7.5','KB-7.5','DK-1','RB-1');
+INSERT INTO table_fc VALUES (7.5,'standart','Тип 1','380 AC','220 AC','Altivar 61','PCH-7.5','AV-7.5','AV-7.5-36','AV-7.5-50','AV-7.5-70','AK-1','PK-1',
+  'KM-7.5','DK-1','DR-7.5','DRM-7.5','KM-7.5','TS-7.5');
+INSERT INTO terminal VALUES (7.5,'KL-4','KL-F','KL-M','KL-K');
+INSERT INTO fans VALUES (100,'150x150','VN-100','VR-150');
+INSERT INTO attributes VALUES ('terminal_for_mark','KL-D'), ('dop_kontakt','DK-1'), ('avt_zash_cepey','AV-2'), ('lampa_rab_220','LR-220'),
+  ('lampa_avar_220','LA-220'), ('knopka_pusk_stop','KN-1'), ('perekl_ruch_0_avt','PR-1'), ('avt_fan','AV-1'), ('microklimat_termostat_combi','TM-K'),
+  ('microklimat_termostat_fan','TM-V'), ('microklimat_termostat_obogrev','TM-O'), ('microklimat_svetilnik_s_rozetkoy','SV-R'),
+  ('microklimat_svetilnik_bez_rozetki','SV-1');
+-- One floor series with two sizes (mm) and one wall series with one.
+INSERT INTO enclosures_series VALUES ('SF','Напольный','Поставщик',1), ('SW','Навесной','Поставщик',0);
+INSERT INTO enclosures_sizes VALUES (1,'SF',2000,800,600,1), (2,'SF',1800,600,400,1), (3,'SW',600,400,200,1);
+INSERT INTO enclosures_data_napolniy (ID_sizes, v_sbore_shkaf_splosh_dver_s_platoy, bok_paneli, cokol_pered_200, cokol_bok_200, rim_bolt, zamok1) VALUES
+  (1,'SF-2086','SF-BP-206','SF-C2-8','SF-C2-6','SF-RB','SF-Z'), (2,'SF-1864','SF-BP-184',NULL,NULL,'SF-RB',NULL);
+INSERT INTO enclosures_data_navesnoy (ID_sizes, shkaf_splosh_dver_s_platoy, proushini_standart) VALUES (3,'SW-642','SW-PS');

@@ -97,6 +97,8 @@ Partial Public Class Form_Enclosures
                 tip = DB_puskoreg.read_on_zapros("select tip from enclosures_series where series='" & Series.Text.Replace("'", "''") & "'").Rows(0)("tip").ToString
             Catch ex As Exception
             End Try
+            ' The filter keeps the size position as it was; past the end of the new series' sizes it breaks the bindings below.
+            BS_sizes.Position = 0
             BS_series.Filter = "series='" & Series.Text & "'"
             ' Any type other than "Напольный" is handled as wall-mounted.
             If tip = "Напольный" Then

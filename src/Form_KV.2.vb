@@ -103,7 +103,6 @@ Partial Public Class Form_KV
 
             expr.CommandText = "select kvu as kvu from kvu_standart order by kvu"
             myReader = expr.ExecuteReader
-            myReader.Read()
             i = 0
             Do While myReader.Read
                 i += 1

@@ -5,15 +5,11 @@ Imports DalroZo
 Public Class CalcTests
     Private Shared ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "dalrozo_calc") & "/"
 
-    ' calculate_kv.mdb with water and air, one valve type and the standard DN and Kv series; the form from Btn_KV.
+    ' The shipped calculate_kv.mdb (media, valve types, standard DN and Kv series); the form from Btn_KV.
     Private Function Kv() As Form_KV
         FreshTrial()
         Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\DalroZo", "Path", Dir)
-        MakeDb("calculate_kv", Dir & "calculate_kv.mdb",
-               "INSERT INTO sredi VALUES ('Вода (H2O)','Жидкость',0.998,1,0.12,225,1,1.3,0,273), ('Воздух','Газ',0.001293,17.1,0,38.4,1,1.4,111,273.15)",
-               "INSERT INTO koef_pril9 VALUES ('Клапан односедельный',0.016,0.9,0.72,1,1,0.65)",
-               "INSERT INTO du_standart VALUES (15),(20),(25),(32),(40),(50),(65),(80),(100),(150)",
-               "INSERT INTO kvu_standart VALUES (0.1),(1),(1.6),(2.5),(4),(6.3),(10),(16),(25),(40),(63),(100),(160),(250)")
+        MakeDb("calculate_kv", Dir & "calculate_kv.mdb")
         Start().Btn_KV.PerformClick()
         Return Application.OpenForms.OfType(Of Form_KV)().Last()
     End Function
@@ -33,17 +29,21 @@ Public Class CalcTests
         Assert.InRange(CDbl(ф.rez_Kv_rasch.Text), 10, 13.3)
         ф.D1.SelectedIndex = 0
         Assert.Equal({"32", "Скорость большая"}, {ф.D1.Text, ф.Label_V1.Text})
+        ' A small flow gets the smallest standard Kvs.
+        ф.Q.Text = "500"
+        Calc(ф)
+        Assert.Equal("0,63", ф.rez_Kv_prin.Text)
         ф.Close()
     End Sub
 
-    ' Air is the first state of the list; its Kv comes from the gas formulas (x, Fa, expansion factor).
+    ' Gas is the first state of the list; natural gas takes its Kv from the gas formulas (x, Fa, expansion factor).
     <Fact>
     Public Sub GasTakesTheGasBranch()
         Dim ф = Kv()
         ф.Q.Text = "500"
         Assert.Empty(Calc(ф))
-        Assert.Equal({"Газ", "Воздух", "Турбулентный поток"}, {ф.sreda_sost.Text, ф.sreda.Text, ф.rez_techenie.Text})
-        Assert.Contains("Fa=1", ф.ListBox1.Items.Cast(Of String)())
+        Assert.Equal({"Газ", "Природный газ (CH4)", "Турбулентный поток"}, {ф.sreda_sost.Text, ф.sreda.Text, ф.rez_techenie.Text})
+        Assert.Contains(ф.ListBox1.Items.Cast(Of String)(), Function(l) l.StartsWith("Fa="))
         Assert.True(CDbl(ф.rez_Kv_prin.Text) > CDbl(ф.rez_Kv_rasch.Text))
         ф.Close()
     End Sub

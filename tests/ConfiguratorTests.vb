@@ -6,25 +6,22 @@ Public Class ConfiguratorTests
     Private Shared ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "dalrozo_configurators") & "/"
     Private R As Global.DalroZo.DalroZo
 
-    ' Price and PuskoReg databases in local mode (plus the given PuskoReg rows), then a project with specification S1.
+    ' Price (articles kept without separators, as loaded) and the shipped PuskoReg databases in local mode (plus a second floor series
+    ' and the given PuskoReg rows), then a project with specification S1.
     Private Sub Project(ParamArray puskreg() As String)
         FreshTrial()
         SettingsDalroZo.Default.BD_ispolzovat_local_BD = True
         SettingsDalroZo.Default.Save()
         Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\DalroZo", "Path", Dir)
         MakeDb("price", Dir & "bd_price.mdb", "INSERT INTO Raschet_KP_Statusi VALUES ('Заказ')",
-               "INSERT INTO price (supplier, article, description, tarif, ed_tarif, ur_skidka, valuta) VALUES ('P','AV25','Выключатель',100,1,0,'RUR'), " &
-               "('P','KM1','Контактор',50,1,0,'RUR'), ('P','KA1','Контакт аварийный',10,1,0,'RUR'), ('P','KP1','Контакт положения',12,1,0,'RUR'), " &
-               "('P','DK1','Доп. контакт',5,1,0,'RUR'), ('P','SF2086','Шкаф',900,1,0,'RUR'), ('P','SFRB','Рым-болты',7,1,0,'RUR')")
-        MakeDb("puskreg", Dir & "PuskReg/bd_puskreg.mdb", {"INSERT INTO power VALUES (5.5)",
-               "INSERT INTO table_pp VALUES (5.5,'standart','380 AC','220 AC','Тип 1','LC1D','AV25','AV25S','AV36','AV36S','AV50','AV50S','AV70','AV70S','TR1','KA1','KP1','KM1','DK1','RB1')",
-               "INSERT INTO enclosures_series VALUES ('SF','Напольный','P',1), ('SG','Напольный','P',1), ('WM','Навесной','P',0)",
-               "INSERT INTO enclosures_sizes VALUES (1,'SF',2000,800,600,1), (2,'SF',1800,600,400,1), (3,'WM',600,400,200,1), (4,'SG',1800,600,400,1), (5,'SG',2000,800,600,1)",
-               "INSERT INTO enclosures_data_napolniy (ID_sizes, v_sbore_shkaf_splosh_dver_s_platoy, bok_paneli, cokol_pered_200, cokol_bok_200, rim_bolt, zamok1) VALUES " &
-               "(1,'SF2086','SFBP','SFC2P','SFC2B','SFRB','SFZ'), (2,'SF1864','SFBP2',NULL,NULL,'SFRB',NULL), (4,'SG1864',NULL,NULL,NULL,NULL,NULL), (5,'SG2086',NULL,NULL,NULL,NULL,NULL)",
-               "INSERT INTO enclosures_data_navesnoy (ID_sizes, shkaf_splosh_dver_s_platoy, proushini_standart) VALUES (3,'WM64','WMPS')"}.Concat(puskreg).ToArray())
+               "INSERT INTO price (supplier, article, description, tarif, ed_tarif, ur_skidka, valuta) VALUES ('Поставщик','AV75','Выключатель',100,1,0,'RUR'), " &
+               "('Поставщик','KM75','Контактор',50,1,0,'RUR'), ('Поставщик','AK1','Контакт аварийный',10,1,0,'RUR'), ('Поставщик','PK1','Контакт положения',12,1,0,'RUR'), " &
+               "('Поставщик','DK1','Доп. контакт',5,1,0,'RUR'), ('Поставщик','SF2086','Шкаф',900,1,0,'RUR'), ('Поставщик','SFRB','Рым-болты',7,1,0,'RUR')")
+        MakeDb("puskreg", Dir & "PuskReg/bd_puskreg.mdb", {"INSERT INTO enclosures_series VALUES ('SG','Напольный','Поставщик',1)",
+               "INSERT INTO enclosures_sizes VALUES (4,'SG',1800,600,400,1), (5,'SG',2000,800,600,1)",
+               "INSERT INTO enclosures_data_napolniy (ID_sizes, v_sbore_shkaf_splosh_dver_s_platoy) VALUES (4,'SG1864'), (5,'SG2086')"}.Concat(puskreg).ToArray())
         R = Start()
-        App.UserType(App.ActiveSheet, 1, 1, "KM1")
+        App.UserType(App.ActiveSheet, 1, 1, "KM-7.5")
         App.UserSelect(App.ActiveSheet, 1, 1)
         Answering(Sub() R.Btn_KTS_fast.PerformClick())
     End Sub
@@ -75,11 +72,11 @@ Public Class ConfiguratorTests
                      status = f.Status_Stoimost.Text
                      f.Specifications.Text = "S1"
                      f.Btn_add_to_spec.PerformClick()
-                 End Sub, "INSERT INTO table_upp (tip_upp) VALUES ('Altistar 48')")
-        Assert.Equal({"AV25 2 100,00", "KA1 2 10,00", "KP1 2 12,00", "KM1 2 50,00", "DK1 2 5,00"}, rows)
+                 End Sub)
+        Assert.Equal({"AV-7.5 2 100,00", "AK-1 2 10,00", "PK-1 2 12,00", "KM-7.5 2 50,00", "DK-1 2 5,00"}, rows)
         Assert.Equal("Стоимость: 354,00.", status)
-        Assert.Equal(New Object() {"*ПРА", "AV25", "KA1", "KP1", "KM1", "DK1", "*"}, S1(1).Skip(2))
-        Assert.Equal("Прямой пуск, 2 дв., 5,5 кВт, (элементов: 5)", S1(2)(2))
+        Assert.Equal(New Object() {"*ПРА", "AV-7.5", "AK-1", "PK-1", "KM-7.5", "DK-1", "*"}, S1(1).Skip(2))
+        Assert.Equal("Прямой пуск, 2 дв., 7,5 кВт, (элементов: 5)", S1(2)(2))
         Assert.Equal({"Выключатель", "Контактор"}, {S1(2)(3), S1(2)(6)})
         Assert.Equal({"2", "2"}, {CStr(S1(4)(3)), CStr(S1(4)(6))})
     End Sub
@@ -93,7 +90,7 @@ Public Class ConfiguratorTests
                      f.revers.Checked = True
                      rows = Grid(f.Grid_Basket, 0, 1, 2)
                  End Sub)
-        Assert.Equal({"AV25 2 Автоматический выключатель", "KM1 4 Контактор", "RB1 2 Механическая блокировка реверса"}, rows)
+        Assert.Equal({"AV-7.5 2 Автоматический выключатель", "KM-7.5 4 Контактор", "RB-1 2 Механическая блокировка реверса"}, rows)
     End Sub
 
     ' The line-contactor and bypass rules go by the start method (sposobpuska), not by tippuska.
@@ -110,7 +107,7 @@ Public Class ConfiguratorTests
                      f.tip_upp.SelectedIndex = 0
                      f.tip_upp.SelectedIndex = 1
                      bypass = f.baypas.Enabled
-                 End Sub, "INSERT INTO table_upp (tip_upp) VALUES ('Altistar 22'), ('Altistar 48')")
+                 End Sub, "INSERT INTO table_upp (tip_upp) VALUES ('Altistar 22')")
         Assert.Equal({True, True}, linked)
         Assert.False(bypass)
     End Sub
@@ -133,26 +130,30 @@ Public Class ConfiguratorTests
                        f.Specifications.Text = "S1"
                        f.Btn_add_to_spec.PerformClick()
                    End Sub)
-        Assert.Equal({"SF2086 3 900,00", "SFBP 3 ", "SFC2P 3 ", "SFC2B 3 ", "SFRB 3 7,00"}, rows)
-        Assert.StartsWith("SF2086" & vbTab & "3" & vbTab & "Шкаф с сплошной дверью с монтажной платой" & vbCrLf & "SFBP", buf)
-        Assert.Equal(New Object() {"*Корпус", "SF2086", "SFBP", "SFC2P", "SFC2B", "SFRB", "*"}, S1(1).Skip(2))
+        Assert.Equal({"SF-2086 3 900,00", "SF-BP-206 3 ", "SF-C2-8 3 ", "SF-C2-6 3 ", "SF-RB 3 7,00"}, rows)
+        Assert.StartsWith("SF-2086" & vbTab & "3" & vbTab & "Шкаф с сплошной дверью с монтажной платой" & vbCrLf & "SF-BP-206", buf)
+        Assert.Equal(New Object() {"*Корпус", "SF-2086", "SF-BP-206", "SF-C2-8", "SF-C2-6", "SF-RB", "*"}, S1(1).Skip(2))
         Assert.Equal("SF (элементов: 5)", S1(2)(2))
         Assert.Equal({"3", "3"}, {CStr(S1(4)(3)), CStr(S1(4)(7))})
     End Sub
 
-    ' Tips filters the series; a wall series shows the wall panel and its own articles.
+    ' Tips filters the series; a wall series shows the wall panel and its own articles. Switching works from the second floor size, and back.
     <Fact>
     Public Sub EnclosuresWallTypeListsWallSeriesAndSwitchesPanels()
-        Dim series As List(Of String) = Nothing, panels As Boolean() = Nothing, rows As List(Of String) = Nothing
+        Dim series As List(Of String) = Nothing, panels As Boolean() = Nothing, rows As List(Of String) = Nothing, back As List(Of String) = Nothing
         Enclosures(Sub(f)
+                       f.BS_sizes.Position = 1
                        f.Tips.Text = "Навесной"
                        series = f.Series.Items.Cast(Of String)().ToList()
                        panels = {f.Panel_napolnie_shkafi.Visible, f.Panel_navesnie_shkafi.Visible}
                        rows = Grid(f.DGV_Basket, 0, 1)
+                       f.Tips.Text = "Напольный"
+                       back = Grid(f.DGV_Basket, 0, 1)
                    End Sub)
-        Assert.Equal({"WM"}, series)
+        Assert.Equal({"SW"}, series)
         Assert.Equal({False, True}, panels)
-        Assert.Equal({"WM64 1", "WMPS 1"}, rows)
+        Assert.Equal({"SW-642 1", "SW-PS 1"}, rows)
+        Assert.Equal({"SF-2086 1", "SF-BP-206 1", "SF-C2-8 1", "SF-C2-6 1", "SF-RB 1"}, back)
     End Sub
 
     ' A new series keeps the chosen size; an option with no article for the size is disabled and marked "!".

@@ -5,20 +5,14 @@ Imports System.Threading
 Public Class EstimateTests
     Implements IDisposable
     Private ReadOnly культура As CultureInfo = Thread.CurrentThread.CurrentCulture
-    Private Const Ф1 = "I степень - ТОУ имеет действующие аналоги в России  и возможно, за рубежом"
-    Private Const Ф2 = "Непрерывный (с длительным поддержанием режимов, близких к установившимся, и практически безостановочной подачей сырья и реагентов)"
 
-    ' Price DB in local mode with two documents (one of ТЗ, one of ОР) and the factor/coefficient tables;
-    ' then a project from the ribbon's Btn_KTS_fast on a typed cell. The form is written for a Russian locale.
+    ' The shipped price DB (documents, factors, coefficients) in local mode; then a project from the ribbon's Btn_KTS_fast
+    ' on a typed cell. The form is written for a Russian locale.
     Private Function Проект() As Global.DalroZo.DalroZo
         Thread.CurrentThread.CurrentCulture = New CultureInfo("ru-RU")
         FreshTrial()
         Dim папка = IO.Path.Combine(IO.Path.GetTempPath(), "dalrozo_estimates") & "/"
-        MakeDb("price", папка & "bd_price.mdb",
-               "INSERT INTO estimates_3SP VALUES (0,1,'П','Техническое задание','ТЗ','Предпроектная часть',1,'','Базовый'), (0,2,'П','Пояснительная записка','П2','Общесистемные решения',0.5,'','')",
-               "INSERT INTO estimates_4F VALUES ('Ф1','" & Ф1 & "',10,0,0,0,0,0,0), ('Ф2','" & Ф2 & "',5,1,1,1,1,1,1)",
-               ПК("estimates_5_1PK", "К2 К3 К4 К5 К6 К7 К8 К12 К13 К14"), ПК("estimates_5_2PK", "К9.1 К9.2 К9.3 К9.4 К9.5 К9.6 К15 К16"),
-               ПК("estimates_5_3PK", "К10.1 К10.2 К10.3 К10.4 К10.5 К10.6"))
+        MakeDb("price", папка & "bd_price.mdb")
         Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\DalroZo", "Path", папка)
         Dim ribbon = Start()
         App.UserType(App.ActiveSheet, 1, 1, "ART-1")
@@ -30,10 +24,6 @@ Public Class EstimateTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Thread.CurrentThread.CurrentCulture = культура
     End Sub
-
-    Private Shared Function ПК(ByVal таблица As String, ByVal обозначения As String) As String
-        Return "INSERT INTO " & таблица & " VALUES " & String.Join(",", обозначения.Split(" "c).Select(Function(о, i) $"(0,{i},'{о}','{о}',1.2)"))
-    End Function
 
     ' The user opens a tab of the form (its Enter runs the calculations).
     Private Shared Sub Вкладка(ByVal ф As Global.DalroZo.Form_estimates, ByVal стр As TabPage)
@@ -64,7 +54,7 @@ Public Class EstimateTests
                 ф.Button4.PerformClick()
                 ф.Close()
             End Sub)
-        Assert.Equal({2, 5, 10, 2}, строк)
+        Assert.Equal({7, 5, 10, 2}, строк)
         Assert.True(цены(0) > 0, String.Join(" | ", окна))
         Assert.InRange(цены(1), цены(0) * 25.81 / 28.5 - 1, цены(0) * 25.81 / 28.5 + 1)
         Dim смета = App.ActiveWorkbook
@@ -97,7 +87,7 @@ Public Class EstimateTests
                 Next
                 ф.Close()
             End Sub)
-        Assert.Equal(цены(0) * 1.2, цены(1), 0)
+        Assert.Equal(цены(0) * 1.1, цены(1), 0)
         Assert.Equal(цены(1), цены(2))
     End Sub
 End Class

@@ -86,7 +86,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub CoefficientK3SavedToDatabaseAndShownInEstimate()
-        Начать("INSERT INTO estimates_5_1PK VALUES (0,1,'К3','Сложность',1.1), (0,2,'К4','',1.1), (0,3,'К6','',1.1), (0,4,'К7','',1.1), (0,5,'К12','',1), (0,6,'К13','',1.2)")
+        Начать()
         Dim было As Decimal
         Answering(Sub() Globals.Ribbons.Ribbon1.BtnSettings.PerformClick(),
             Sub(f)
@@ -107,7 +107,7 @@ Public Class SettingsTests
         End Using
         Answering(Sub() Globals.Ribbons.Ribbon1.Btn_estimates.PerformClick(),
             Sub(f)
-                было = CType(f, Form_estimates).DG_PK5_1.Rows(0).Cells("znach").Value
+                было = CType(f, Form_estimates).DG_PK5_1.Rows(1).Cells("znach").Value
                 f.Close()
             End Sub)
         Assert.Equal(1.15D, было)
