@@ -294,9 +294,12 @@ Namespace Microsoft.Office.Interop.Excel
                 Sh.Wb.Refresh()
                 Try
                     ' Excel shows its built-in short date (m/d/yyyy, id 14) and date-time (m/d/yyyy h:mm, id 22) in the system's date form.
-                    Dim cell = XS.Cell(R1, C1), nf = cell.Style.NumberFormat
-                    Dim withTime = nf.NumberFormatId = 22 OrElse nf.Format.ToLowerInvariant() = "m/d/yyyy h:mm"
-                    If (withTime OrElse nf.NumberFormatId = 14 OrElse nf.Format.ToLowerInvariant() = "m/d/yyyy") AndAlso TypeOf CellValue(R1, C1, False) Is Date Then Return CDate(CellValue(R1, C1, False)).ToString("d", CultureInfo.CurrentCulture) & If(withTime, CDate(CellValue(R1, C1, False)).ToString(" H:mm"), "")
+                    Dim cell = XS.Cell(R1, C1), nf = cell.Style.NumberFormat, f = nf.Format.ToLowerInvariant()
+                    Dim withTime = nf.NumberFormatId = 22 OrElse f = "m/d/yyyy h:mm"
+                    If withTime OrElse nf.NumberFormatId = 14 OrElse f = "m/d/yyyy" Then
+                        Dim v = CellValue(R1, C1, False)
+                        If TypeOf v Is Date Then Return CDate(v).ToString("d", CultureInfo.CurrentCulture) & If(withTime, CDate(v).ToString(" H:mm"), "")
+                    End If
                     Return cell.GetFormattedString()
                 Catch
                     Return "#ИМЯ?"
