@@ -236,13 +236,18 @@ Public Class ProjectTests
         s.Save()
     End Sub
 
-    <Fact>
-    Public Sub J31_ArticleTypedFillsRowFromPrice()
+    ' A project made on that price database, its S1 active with the row after the three made ones selected.
+    Private Function S1НаПрайсе() As XL.Worksheet
         Прайс()
-        Dim wb = Проект()
-        Dim s1 As XL.Worksheet = wb.Worksheets("S1")
+        Dim s1 As XL.Worksheet = Проект().Worksheets("S1")
         s1.Activate()
         App.UserSelect(s1, 8, 1)
+        Return s1
+    End Function
+
+    <Fact>
+    Public Sub J31_ArticleTypedFillsRowFromPrice()
+        Dim s1 = S1НаПрайсе()
         Assert.Empty(Answering(Sub() App.UserType(s1, 8, 4, "5")))
         Assert.Empty(Answering(Sub() App.UserType(s1, 8, 1, "100200")))
         Assert.Equal("Насос", s1.Cells(8, 2).Value)
@@ -254,17 +259,13 @@ Public Class ProjectTests
         Assert.Equal(900.0, CDbl(s1.Cells(8, 12).Value), 6)
         Assert.Equal("*", s1.Cells(9, 1).Value)
         Assert.Equal(4, s1.ListObjects("tabl_S1").ListRows.Count)
-        Assert.Equal(Environment.UserName, wb.Worksheets("Проект").Cells(6, 30).Value)
+        Assert.Equal(Environment.UserName, App.ActiveWorkbook.Worksheets("Проект").Cells(6, 30).Value)
     End Sub
 
     ' A typed sale price back-solves the markup; an article the database lacks keeps the row's values and is marked.
     <Fact>
     Public Sub J31_TypedPriceAndUnknownArticle()
-        Прайс()
-        Dim wb = Проект()
-        Dim s1 As XL.Worksheet = wb.Worksheets("S1")
-        s1.Activate()
-        App.UserSelect(s1, 8, 1)
+        Dim s1 = S1НаПрайсе()
         Answering(Sub() App.UserType(s1, 8, 1, "100200"))
         Assert.Empty(Answering(Sub() App.UserType(s1, 8, 15, "1170")))
         Assert.Equal(0.3, CDbl(s1.Cells(8, 14).Value), 6)
