@@ -42,9 +42,9 @@ Partial Public Class DalroZo
         If sheet_name = "Проект" Then
             'на листе проекта можно удалить много строк
             Dim rank As Integer = 0
-            ' Holds at most 100 UIDs. Slot 0 is never used, so rank is both the count and the last
+            ' One slot per selected row. Slot 0 is never used, so rank is both the count and the last
             ' filled index.
-            Dim UID_for_delete(0 To 100) As Object
+            Dim UID_for_delete(0 To Globals.ThisAddIn.Application.Selection.rows.count) As Object
             For Each row In Globals.ThisAddIn.Application.Selection.rows
                 'удаляются только строки КТС
                 If 5 < row.Cells.Row And row.Cells.Row <= tabl.ListRows.Count + 5 Then

@@ -209,4 +209,17 @@ Public Class ToolsTests
         App.UserType(wb.Worksheets("Проект"), 6, 18, "4")
         Assert.Equal(start.AddDays(4), CDate(wb.Worksheets("Проект").Cells(6, 17).Value))
     End Sub
+
+    ' Delete on Проект with more than a hundred specifications selected; the import makes them.
+    <Fact>
+    Public Sub DeleteTakesMoreThanAHundredSelectedSpecifications()
+        Dim wb = Project("A1")
+        Import(Enumerable.Range(1, 100).Select(Function(i) New Object() {"D" & i, "A1", "", 1}).ToArray())
+        Dim p As XL.Worksheet = wb.Worksheets("Проект")
+        App.UserActivateSheet(p)
+        App.UserSelect(p, 6, 1, 101, 1)
+        Answering(Sub() R.Btn_delete.PerformClick(), Sub(f) f.DialogResult = DialogResult.Yes)
+        Assert.Empty(Column(wb, "Проект", 1))
+        Assert.True(App.EnableEvents)
+    End Sub
 End Class
