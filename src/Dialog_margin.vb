@@ -511,7 +511,7 @@ Public Class Dialog_margin
                 ust_stoimost.Value = r_stoimost1
                 ust_nacenku.Value = ((ust_stoimost.Value / r_sebestoimost) - 1) * 100
                 ust_marja.Value = r_stoimost1 - r_sebestoimost
-                skidka.Value = 1 - tek_marja.Text / ust_marja.Value
+                skidka.Value = -1 * Math.Round(((r_sebestoimost * ((ust_nacenku.Value / 100) + 1) / r_stoimost) - 1) * 100, 3)
 
                 ust_nacenku.ForeColor = Color.Black
                 ust_stoimost.ForeColor = Color.Black

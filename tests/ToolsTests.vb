@@ -178,11 +178,15 @@ Public Class ToolsTests
     <Fact>
     Public Sub DiscountFromTariffKeepsEachRowAtTheMinimumMarkup()
         Dim wb = Project("A1", "A2")
+        Dim discount As Decimal
         Margin(wb, Sub(m)
                        m.TabControl1.SelectedIndex = 1
                        m.skidka_ot_tarifa.Value = 20
+                       discount = m.skidka.Value
                        m.Btn_ok.PerformClick()
                    End Sub)
+        ' 80 + 55 against the current 198 (cost 120 at 65 %).
+        Assert.Equal(100 * (1 - 135 / 198), CDbl(discount), 2)
         Dim n = Column(wb, "S1", 14)
         Assert.Equal(0.8 / 0.7 - 1, CDbl(n(0)), 9)
         Assert.Equal(0.1, CDbl(n(1)), 9)
