@@ -387,6 +387,9 @@ Partial Public Class Form_estimates
         ' 8.
         Dim stroka_end_table_price As Integer ' колонка
         stroka_end_table_price = 10
+        ' Excel deletes no part of a merged area, so the price block title is unmerged for the
+        ' deletes and merged again over the remaining columns after them.
+        excel_sheets.Range("A" & stroka_bch - 2 & ":J" & stroka_bch - 2).MergeCells = False
         If выбрано_ПО = False Then
             ' Columns are deleted from right (ПО, column 10) to left (ТЗ, column 4). Each Delete
             ' shifts the cells to its right one column left, so going right to left keeps the
@@ -420,6 +423,7 @@ Partial Public Class Form_estimates
             excel_sheets.Range(excel_sheets.Cells(14, 4), excel_sheets.Cells(stroka_excel, 4)).Delete()
             stroka_end_table_price = stroka_end_table_price - 1
         End If
+        excel_sheets.Range(excel_sheets.Cells(stroka_bch - 2, 1), excel_sheets.Cells(stroka_bch - 2, stroka_end_table_price)).MergeCells = True
 
 
         ' Three rows down leaves two blank rows between the price table and the notes.

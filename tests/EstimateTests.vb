@@ -51,8 +51,11 @@ Public Class EstimateTests
                 ф.Date_cen_koef_infl.SelectedIndex = 11 ' I квартал 2012 г. (25,81)
                 цены.AddRange({Цена(ф, 14), Цена(ф, 12)})
                 ф.Btn_add_to_spec.PerformClick()
-                ф.Button4.PerformClick()
-                ф.Close()
+                ' Posted, so that a message box the export shows is answered too.
+                ф.BeginInvoke(Sub()
+                                  ф.Button4.PerformClick()
+                                  ф.Close()
+                              End Sub)
             End Sub)
         Assert.Equal({7, 5, 10, 2}, строк)
         Assert.True(цены(0) > 0, String.Join(" | ", окна))

@@ -3,6 +3,7 @@
 ' styles are handed on to ClosedXML.
 Imports System.Globalization
 Imports ClosedXML.Excel
+Imports System.Runtime.InteropServices
 
 Namespace Microsoft.Office.Interop.Excel
     ' A rectangle of cells R1..R2 x C1..C2; Kind 1 is a Rows collection, 2 a Columns collection.
@@ -475,6 +476,8 @@ Namespace Microsoft.Office.Interop.Excel
         ' Delete: Shift xlShiftUp (-4162) or xlToLeft (-4159); whole rows/columns go entirely.
         Public Function Delete(Optional ByVal Shift As Object = Nothing) As Object
             Dim up = If(Kind = 1 OrElse WholeRows, True, If(Kind = 2 OrElse WholeCols, False, If(None(Shift), Not Tall(), CInt(Shift) = -4162)))
+            ' Excel deletes no part of a merged area.
+            If Not (Kind = 1 OrElse WholeRows OrElse Kind = 2 OrElse WholeCols) AndAlso XS.MergedRanges.Any(Function(m) m.Intersects(XR) AndAlso Not XR.Contains(m)) Then Throw New COMException("Невозможно изменить часть объединенной ячейки.", &H800A03EC)
             Sh.DeleteCells(R1, C1, R2, C2, up)
             Return True
         End Function
