@@ -7,10 +7,9 @@ Partial Public Class Form_estimates
         ' Any runtime error jumps to do_exit, leaving whatever has been built so far in the
         ' workbook. The label is also reached after normal completion, with Err.Number at 0.
         On Error GoTo do_exit
-        РАСЧЕТ_6ПРОЕКТ()
-
         ' This is the Excel instance that hosts the add-in. The new workbook is created inside it.
         Dim excel_app As Excel.Application = Globals.ThisAddIn.Application
+        РАСЧЕТ_6ПРОЕКТ()
 
         ' Prompts stay off for the whole build. Both settings are switched back on at the end and
         ' again in the error path, so leaving either path in place matters.
