@@ -62,13 +62,13 @@ Public Class FormFind
     
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         ' With a specification chosen, a double click adds the article from column 0; otherwise it
-        ' copies the current cell's value to the clipboard.
+        ' copies the current cell's value, when there is one, to the clipboard.
         If Specification.Text <> "" Then
             ' A header double click has RowIndex -1 and is ignored.
             If e.RowIndex >= 0 Then
                 add_to_specification(DataGridView1.Rows(e.RowIndex).Cells(0).Value.ToString())
             End If
-        Else
+        ElseIf DataGridView1.CurrentCell IsNot Nothing AndAlso Convert.ToString(DataGridView1.CurrentCell.Value) <> "" Then
             My.Computer.Clipboard.SetText(DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(DataGridView1.CurrentCell.ColumnIndex).Value.ToString())
         End If
     End Sub

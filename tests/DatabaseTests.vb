@@ -85,6 +85,15 @@ Public Class DatabaseTests
                 For Each row As DataGridViewRow In ф.DataGridView1.Rows
                     r.Add(row.Cells(0).Value & "|" & row.Cells(1).Value & "|" & row.Cells(6).Value)
                 Next
+                ' With no specification chosen, a double click on an empty cell copies nothing.
+                ф.DataGridView1.CurrentCell = ф.DataGridView1.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible AndAlso Convert.ToString(c.Value) = "")
+                If ф.Specification.Text = "" Then
+                    Try
+                        GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ф.DataGridView1, {New DataGridViewCellEventArgs(ф.DataGridView1.CurrentCell.ColumnIndex, 0)})
+                    Catch ex As Reflection.TargetInvocationException
+                        r.Add(ex.InnerException.GetType().Name)
+                    End Try
+                End If
                 r.Add("поставщики: " & String.Join(",", ф.Suppliers.Items.Cast(Of Object)()) & "; в спецификацию " & ф.Btn_add.Enabled)
                 If спец <> "" Then
                     ф.Specification.Text = спец
