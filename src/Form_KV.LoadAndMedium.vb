@@ -244,29 +244,28 @@ Partial Public Class Form_KV
                 myReader.Read()
                 'плотность
                 p_ediz.Text = "г/см3"
-                ' Math.Round with no digit count gives a whole number, with halves going to even:
-                ' 0.998 becomes 1 and 2.5 becomes 2.
-                p.Text = Math.Round(myReader("plotnost"))
+                ' Rounded to 10 decimals, as in the medium handler.
+                p.Text = Math.Round(myReader("plotnost"), 10)
 
                 'Динамическая вязкость м
                 m_ediz.Text = "cP"
-                m.Text = Math.Round(myReader("din_vyazkost"))
+                m.Text = Math.Round(myReader("din_vyazkost"), 10)
 
                 'Давление насыщенных паров Pnp
                 Pnp_ediz.Text = "ат (кгс/см2)"
-                Pnp.Text = Math.Round(myReader("P_nas_para"))
+                Pnp.Text = Math.Round(myReader("P_nas_para"), 10)
 
                 'Давление критическое Pkr
                 Pkr_ediz.Text = "ат (кгс/см2)"
-                Pkr.Text = Math.Round(myReader("P_krit"))
+                Pkr.Text = Math.Round(myReader("P_krit"), 10)
 
                 'Кинематическая вязкость kin_v
                 kin_v_ediz.Text = "м2/с"
-                K.Text = Math.Round(myReader("koef_szim"))
-                a.Text = Math.Round(myReader("adiabata"))
-                Постоянная_сазерленда.Text = Math.Round(myReader("post_sazerlenda"))
-                Динамическая_вязкость_0.Text = Math.Round(myReader("din_vyazkost"))
-                Температура_Т0.Text = Math.Round(myReader("T0"))
+                K.Text = Math.Round(myReader("koef_szim"), 10)
+                a.Text = Math.Round(myReader("adiabata"), 10)
+                Постоянная_сазерленда.Text = Math.Round(myReader("post_sazerlenda"), 10)
+                Динамическая_вязкость_0.Text = Math.Round(myReader("din_vyazkost"), 10)
+                Температура_Т0.Text = Math.Round(myReader("T0"), 10)
                 Access_BD.connect_close()
                 connected.Close()
             End If
