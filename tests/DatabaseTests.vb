@@ -86,8 +86,8 @@ Public Class DatabaseTests
                     r.Add(row.Cells(0).Value & "|" & row.Cells(1).Value & "|" & row.Cells(6).Value)
                 Next
                 ' With no specification chosen, a double click on an empty cell copies nothing.
-                ф.DataGridView1.CurrentCell = ф.DataGridView1.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible AndAlso Convert.ToString(c.Value) = "")
                 If ф.Specification.Text = "" Then
+                    ф.DataGridView1.CurrentCell = ф.DataGridView1.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible AndAlso Convert.ToString(c.Value) = "")
                     Try
                         GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ф.DataGridView1, {New DataGridViewCellEventArgs(ф.DataGridView1.CurrentCell.ColumnIndex, 0)})
                     Catch ex As Reflection.TargetInvocationException
